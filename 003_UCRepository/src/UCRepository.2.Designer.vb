@@ -1,0 +1,50 @@
+Partial Class UCRepository
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents Thread_DTLoader As System.ComponentModel.BackgroundWorker
+    Friend WithEvents mnu_Repository_Main As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents mnuMain_Reload As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DlWindowTitle1 As DLWindowTitle
+    Friend WithEvents BackgroundWorker1_OnlineStatus As System.ComponentModel.BackgroundWorker
+    Friend WithEvents cMenu_Tree As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents cMenu_Server As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cMenu_Group As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents DlWindowResizer1 As DLWindowResizer
+    Friend WithEvents pSearchPanel As System.Windows.Forms.Panel
+    Friend WithEvents lblSearch As System.Windows.Forms.Label
+    Friend WithEvents txtSuperSearch As System.Windows.Forms.TextBox
+    Friend WithEvents ToolTip2 As System.Windows.Forms.ToolTip
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents gLoading As MRG.Controls.UI.LoadingCircle
+    Friend WithEvents btnDelete As DLAlphaButton
+    Friend WithEvents btnEditServer As DLAlphaButton
+    Friend WithEvents btnRefresh As DLAlphaButton
+    Friend WithEvents btnMore As DLAlphaButton
+    Private WithEvents gMainPanel As Ascend.Windows.Forms.GradientPanel
+    Friend WithEvents cMenu_More As ContextMenuStrip
+    Friend WithEvents mnuRepositoryConfiguration As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As ToolStripSeparator
+    Friend WithEvents mnuEditObjectDetails As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem4 As ToolStripSeparator
+    Friend WithEvents AddNewServerToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents DeleteServerToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ServerToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents GroupToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents lblNumSearchResults As Label
+    Friend WithEvents btnSearchNavigateNext As DLAlphaButton
+    Friend WithEvents btnSearchNavigatePrev As DLAlphaButton
+    Friend WithEvents TreeView1 As GalteZaUC.UserControls.DLTreeViewExtender
+    Friend WithEvents txtMouseXY As TextBox
+    Friend WithEvents DlIntellisenseBox1 As DLIntellisenseBox
+    Friend WithEvents pLowerStats As Panel
+    Friend WithEvents Label2 As Label
+    Friend WithEvents lblStatsNumOfServers As Label
+    Friend WithEvents Label5 As Label
+    Friend WithEvents DlAlphaButton1 As DLAlphaButton
+    Friend WithEvents btnAddGroup As DLAlphaButton
+    Friend WithEvents mnuAssignServerToGroup As ToolStripMenuItem
+    Friend WithEvents EmptyToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents mnuUnassignServerFromGroup As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As ToolStripSeparator
+End Class

@@ -300,13 +300,13 @@ namespace GalteZa.DLCoreEngineCs.Data
                         }
                         catch (Exception ex)
                         {
-                            // Cancellation is rethrown as a wrapped exception. Other open errors
-                            // are caught here, which leaves the connection closed and the status
-                            // Unknown.
+                            // Cancellation is rethrown as a wrapped exception, other open errors
+                            // as they are, so that the status below tells them apart.
                             if (ex.Message.Contains("A task was canceled"))
                             {
                                 throw new Exception("Internal Timeout Enforcement", ex);
                             }
+                            throw;
                         }
                     }
                     else { await conn.OpenAsync(); }

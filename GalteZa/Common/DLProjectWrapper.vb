@@ -1,0 +1,28 @@
+Namespace Common
+    ''' <summary>
+    ''' What a program hands its parts: its logger, through which they report.
+    ''' </summary>
+    Public Class DLProjectWrapper
+
+        Public Property myLogger As DLLogger
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(logger As DLLogger)
+            myLogger = logger
+        End Sub
+
+        Public Sub WriteDebug(message As String, Optional messageSource As String = "", Optional severity As DLLogger.LogSeverity_Enum = DLLogger.LogSeverity_Enum.Debug)
+            myLogger?.WriteDebug(message, messageSource, severity)
+        End Sub
+
+        Public Sub ReportError(ex As Exception, Optional sName As String = "",
+                               Optional severity As DLLogger.LogSeverity_Enum = DLLogger.LogSeverity_Enum.Error,
+                               Optional includeMsgBox As Boolean = False, Optional extraInfo As String = Nothing,
+                               Optional includeStackTrace As Boolean = False)
+            myLogger?.ReportError(ex, sName, includeMsgBox, severity, extraInfo, includeStackTrace)
+        End Sub
+
+    End Class
+End Namespace

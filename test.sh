@@ -6,6 +6,8 @@ cd "$(dirname "$0")"
 dotnet build BackEnd.sln -nologo -v q -clp:ErrorsOnly || { echo "0 passed, 1 failed"; exit 1; }
 runner="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 export MONO_IOMAP=all
+source tests/dbservers.sh
+trap stop_dbservers EXIT
 results=$(mktemp -d)
 for dll in tests/*/bin/Debug/net48/*.Tests.dll; do
   name=$(basename "$dll" .dll)

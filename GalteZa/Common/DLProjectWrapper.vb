@@ -13,6 +13,13 @@ Namespace Common
             myLogger = logger
         End Sub
 
+        ''' <summary>A registry for the program's settings under appName, remembering where the program runs from.</summary>
+        Public Function InitReg(appName As String, exePath As String) As DLRegistry
+            Dim reg As New DLRegistry With {.AppName = appName, .LoggerObject = myLogger}
+            reg.SetValue("ExecutablePath", exePath)
+            Return reg
+        End Function
+
         Public Sub WriteDebug(message As String, Optional messageSource As String = "", Optional severity As DLLogger.LogSeverity_Enum = DLLogger.LogSeverity_Enum.Debug)
             myLogger?.WriteDebug(message, messageSource, severity)
         End Sub

@@ -167,7 +167,7 @@ public static class Parser
     static List<Tok> Until(List<Tok> t, ref int p, string kind)
     {
         int start = p, depth = 0, cases = 0;
-        bool sawSet = false, sawSelect = false;
+        bool sawSet = false, sawSelect = false, sawValues = false;
         for (; p < t.Count; p++)
         {
             var k = t[p];
@@ -176,6 +176,7 @@ public static class Parser
             if (depth > 0) continue;
             if (k.IsOp(";")) break;
             if (k.Is("CASE")) { cases++; continue; }
+            if (k.Is("VALUES")) sawValues = true;
             if (k.Kind != K.Word || !Starters.Contains(k.Up)) continue;
             if (cases > 0 && k.Is("END")) { cases--; continue; }
             if (cases > 0 && k.Is("ELSE")) continue;
@@ -183,7 +184,7 @@ public static class Parser
             if (k.Is("SELECT"))
             {
                 if (prev != null && prev.Is("UNION", "ALL", "EXCEPT", "INTERSECT")) continue;
-                if (kind == "INSERT" && !sawSelect) { sawSelect = true; continue; }
+                if (kind == "INSERT" && !sawSelect && !sawValues) { sawSelect = true; continue; }
                 if (kind == "WITH" && !sawSelect) { sawSelect = true; continue; }
             }
             if (k.Is("SET") && kind == "UPDATE" && !sawSet) { sawSet = true; continue; }
@@ -470,6 +471,8 @@ public class Engine : IDisposable
         "@@IDENTITY" => Convert.ToInt64(new SqliteCommand("SELECT last_insert_rowid()", _c).ExecuteScalar()),
         "@@TRANCOUNT" or "@@ERROR" => 0L,
         "@@LANGUAGE" => "us_english",
+        "@@CPU_BUSY" => Catalog.CpuTicks(true),
+        "@@IDLE" => Catalog.CpuTicks(false),
         _ => throw new SqlError(137, $"Must declare the scalar variable \"{name}\"."),
     };
 
@@ -674,7 +677,15 @@ public class Engine : IDisposable
                     sb.Append(k.Text.StartsWith("@@") ? "@__" + k.Text[2..] : k.Text);
                     break;
                 case K.Ident: sb.Append(Q(k.Text)); break;
-                case K.Name: sb.Append(Resolve(k.Parts)); break;
+                case K.Name:
+                    sb.Append(Resolve(k.Parts));
+                    // Arguments of a catalog function such as sys.dm_io_virtual_file_stats(NULL, NULL) are not used.
+                    if (next == "(" && k.Parts[^2].Equals("sys", StringComparison.OrdinalIgnoreCase))
+                    {
+                        int d = 0;
+                        do { i++; if (t[i].IsOp("(")) d++; else if (t[i].IsOp(")")) d--; } while (d > 0);
+                    }
+                    break;
                 case K.Op when k.Text == "+" && ((i > 0 && t[i - 1].Kind == K.Str) || (i + 1 < t.Count && t[i + 1].Kind == K.Str)):
                     sb.Append("||"); break;
                 case K.Word when k.Is("TOP") && i > 0 && t[i - 1].Is("SELECT", "DISTINCT"):

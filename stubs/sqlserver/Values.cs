@@ -133,7 +133,7 @@ public static class Functions
             return name == null ? (long?)null : list.Where(d => d.Name.Equals(name, StringComparison.OrdinalIgnoreCase)).Select(d => (long?)d.Id).FirstOrDefault();
         }, false);
         c.CreateFunction("DB_NAME", (object[] a) =>
-            a.Length == 0 ? c.Database : s.Databases().Where(d => d.Id == Convert.ToInt64(a[0])).Select(d => d.Name).FirstOrDefault(), false);
+            a.Length == 0 ? s.CanonicalName(Path.GetFileNameWithoutExtension(c.DataSource)) : s.Databases().Where(d => d.Id == Convert.ToInt64(a[0])).Select(d => d.Name).FirstOrDefault(), false);
         c.CreateFunction("OBJECT_ID", (object[] a) => Catalog.ObjectId(s, c, Values.ToText(a[0])), false);
         c.CreateFunction("SERVERPROPERTY", (string p) => Catalog.ServerProperty(s, p), false);
         c.CreateFunction("SUSER_SNAME", () => s.User, false);

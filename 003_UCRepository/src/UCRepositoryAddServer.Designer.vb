@@ -29,11 +29,11 @@ Partial Class UCRepositoryAddServer
         Me.Label1 = New System.Windows.Forms.Label()
         Me.txtServerComments = New System.Windows.Forms.TextBox()
         Me.Label2 = New System.Windows.Forms.Label()
-        Me.btnTestConnection = New UCRepository.DLAlphaButton()
-        Me.btnCancel = New UCRepository.DLAlphaButton()
-        Me.btnSaveAndClose = New UCRepository.DLAlphaButton()
-        Me.DlsqlAuthDialog1 = New UCRepository.DLSQLAuthDialog()
-        Me.DlWindowTitle1 = New UCRepository.DLWindowTitle()
+        Me.btnTestConnection = New Ascend.Windows.Forms.DLAlphaButton()
+        Me.btnCancel = New Ascend.Windows.Forms.DLAlphaButton()
+        Me.btnSaveAndClose = New Ascend.Windows.Forms.DLAlphaButton()
+        Me.DlsqlAuthDialog1 = New GalteZaUC.UserControls.DLSQLAuthDialog()
+        Me.DlWindowTitle1 = New GalteZaUC.UserControls.DLWindowTitle()
         Me.SuspendLayout()
         '
         'txtServerName
@@ -248,7 +248,7 @@ Partial Class UCRepositoryAddServer
         Me.DlsqlAuthDialog1.DatabaseLabelValue = "Default Database:"
         Me.DlsqlAuthDialog1.DatabaseSelectionEnabled = True
         Me.DlsqlAuthDialog1.defaultDatabase = "master"
-        Me.DlsqlAuthDialog1.DialogType = UCRepository.DLSQLAuthDialog.DialogTypeEnum.DatabaseTable
+        Me.DlsqlAuthDialog1.DialogType = GalteZaUC.UserControls.DLSQLAuthDialog.DialogTypeEnum.DatabaseTable
         Me.DlsqlAuthDialog1.Font = New System.Drawing.Font("Calibri", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.DlsqlAuthDialog1.Location = New System.Drawing.Point(3, 59)
         DLLogger1.Default_Severity = GalteZa.DLLogger.LogSeverity_Enum.Info
@@ -337,14 +337,14 @@ Partial Class UCRepositoryAddServer
 
     End Sub
 
-    Friend WithEvents DlWindowTitle1 As UCRepository.DLWindowTitle
-    Friend WithEvents btnTestConnection As UCRepository.DLAlphaButton
-    Friend WithEvents btnCancel As UCRepository.DLAlphaButton
-    Friend WithEvents btnSaveAndClose As UCRepository.DLAlphaButton
+    Friend WithEvents DlWindowTitle1 As GalteZaUC.UserControls.DLWindowTitle
+    Friend WithEvents btnTestConnection As Ascend.Windows.Forms.DLAlphaButton
+    Friend WithEvents btnCancel As Ascend.Windows.Forms.DLAlphaButton
+    Friend WithEvents btnSaveAndClose As Ascend.Windows.Forms.DLAlphaButton
     Friend WithEvents txtServerName As System.Windows.Forms.TextBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents txtServerComments As System.Windows.Forms.TextBox
     Friend WithEvents Label2 As System.Windows.Forms.Label
-    Protected WithEvents DlsqlAuthDialog1 As UCRepository.DLSQLAuthDialog
+    Protected WithEvents DlsqlAuthDialog1 As GalteZaUC.UserControls.DLSQLAuthDialog
 
 End Class

@@ -66,16 +66,16 @@ Public Class DLDatabaseProperties
                         ' lands in the same Catch.
                         With dtResultsEx.Rows(0)
                             lblDataFilesNumber.Text = .Item("data_files")
-                            lblSizeDataFiles.Text = dlc.getBestSizeUnit(.Item("total_files_size_kb"), 2)
+                            lblSizeDataFiles.Text = DLCommonFunctionsCs.GetBestSizeUnit(.Item("total_files_size_kb"), 2)
                             lblLogFilesNumber.Text = .Item("log_files")
-                            lblLogFileSize.Text = dlc.getBestSizeUnit(.Item("total_log_files_size_kb"), 2)
-                            lblTableSpace.Text = dlc.getBestSizeUnit(.Item("data_size_kb"), 2)
-                            lblIndexSpace.Text = dlc.getBestSizeUnit(.Item("index_size_kb"), 2)
+                            lblLogFileSize.Text = DLCommonFunctionsCs.GetBestSizeUnit(.Item("total_log_files_size_kb"), 2)
+                            lblTableSpace.Text = DLCommonFunctionsCs.GetBestSizeUnit(.Item("data_size_kb"), 2)
+                            lblIndexSpace.Text = DLCommonFunctionsCs.GetBestSizeUnit(.Item("index_size_kb"), 2)
                             ' Percentages are taken against total_table_data_size_kb, not the file
                             ' total; for example, 750 kb of data in a 1000 kb total shows "(75%)".
                             lblTableSpacePr.Text = "(" & Math.Round((.Item("data_size_kb") * 100) / .Item("total_table_data_size_kb"), 2) & "%)"
                             lblIndexSpacePr.Text = "(" & Math.Round((.Item("index_size_kb") * 100) / .Item("total_table_data_size_kb"), 2) & "%)"
-                            lblFreeSpace.Text = dlc.getBestSizeUnit(.Item("available_space_kb"), 2)
+                            lblFreeSpace.Text = DLCommonFunctionsCs.GetBestSizeUnit(.Item("available_space_kb"), 2)
                             ' Zero decimals with digit grouping, so 1234567 shows as "1,234,567"
                             ' under an en-US culture.
                             lblTotalRows.Text = FormatNumber(.Item("total_row_count"), 0, TriState.False, TriState.UseDefault, TriState.True)
@@ -97,7 +97,7 @@ Public Class DLDatabaseProperties
         End If
     End Sub
 
-    Private Sub btnRefresh_ButtonClick(sender As Object, e As MouseEventArgs)
+    Private Sub btnRefresh_ButtonClick(sender As Object, e As MouseEventArgs) Handles btnRefresh.ButtonClick
         LoadData()
     End Sub
 

@@ -275,12 +275,12 @@ Public Class ucServerInfo
                 If Not IsDBNull(ioActivity.Rows(0)("bytes_read_per_second")) Then
                     ' Dividing bytes by 1024 passes a kilobyte figure, for example 2097152 becomes
                     ' 2048.
-                    updateLabelTextThreadSafe(lblIORead, dlc.getBestSizeUnit(ioActivity.Rows(0)("bytes_read_per_second") / 1024, 2) & "/s")
+                    updateLabelTextThreadSafe(lblIORead, DLCommonFunctionsCs.GetBestSizeUnit(ioActivity.Rows(0)("bytes_read_per_second") / 1024, 2) & "/s")
                 Else
                     updateLabelTextThreadSafe(lblIORead, "N/A")
                 End If
                 If Not IsDBNull(ioActivity.Rows(0)("bytes_written_per_second")) Then
-                    updateLabelTextThreadSafe(lblIOWrite, dlc.getBestSizeUnit(ioActivity.Rows(0)("bytes_written_per_second") / 1024, 2) & "/s")
+                    updateLabelTextThreadSafe(lblIOWrite, DLCommonFunctionsCs.GetBestSizeUnit(ioActivity.Rows(0)("bytes_written_per_second") / 1024, 2) & "/s")
                 Else
                     updateLabelTextThreadSafe(lblIOWrite, "N/A")
                 End If

@@ -429,6 +429,7 @@ Partial Public Class UCRepository
     End Sub
 
     Private Sub txtSuperSearch_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtSuperSearch.TextChanged
+        _textbox1Popup()
 
     End Sub
 
@@ -491,7 +492,7 @@ Partial Public Class UCRepository
 
     End Sub
 
-    Private Sub DlWindowTitle1_Close_MouseClick(sender As System.Object, e As System.EventArgs)
+    Private Sub DlWindowTitle1_Close_MouseClick(sender As System.Object, e As System.EventArgs) Handles DlWindowTitle1.Close_MouseClick
         RaiseEvent Closed()
     End Sub
 

@@ -51,7 +51,7 @@ Partial Class frmRepositoryMain
         Me.UcRepository1.EnableInstantGroups = True
         Me.UcRepository1.EnterActsAsDoubleClick = True
         Me.UcRepository1.Font = New System.Drawing.Font("Segoe UI", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.UcRepository1.GroupNumberDisplay = UCRepository.GroupNumberDisplayEnum.EmbedNumber
+        Me.UcRepository1.GroupNumberDisplay = UCRepository.GroupNumberDisplayEnum.DisplayIconNumber
         Me.UcRepository1.InstantServerSelection = False
         Me.UcRepository1.IsDockingWindow = False
         Me.UcRepository1.Location = New System.Drawing.Point(0, 0)

@@ -2,7 +2,7 @@ Imports System.Net
 Imports System.Net.Sockets
 
 ''' <summary>Starts the SQL Server stand-in (stubs/sqlserver) on a free loopback port for the tests that need a server.</summary>
-Public NotInheritable Class StandIn
+Public Class StandIn
     Implements IDisposable
 
     Public Const Password As String = "Stand1n!"

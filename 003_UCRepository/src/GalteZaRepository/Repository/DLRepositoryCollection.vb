@@ -318,7 +318,7 @@ Namespace GalteZaRepository.Repository
                         .Add(New SqlParameter("@LastConnectionAttempt", LastConnectionAttempt))
                     End If
                     If LastConnectionResult IsNot Nothing Then
-                        .Add(New SqlParameter("@LastConnectionResult", LastConnectionResult))
+                        .Add(New SqlParameter("@LastConnectionStatus", LastConnectionResult))
                     End If
 
                 End With

@@ -94,7 +94,7 @@ Public Class SqlLib
                 status = Connection_Status_Enum.LoginFailed
             Else
                 status = Connection_Status_Enum.Failure
-                ReportError(ex, "ValidateConnectionStatus")
+                LoggerObject?.WriteToLog("No connection to " & Settings.Server_Address & ": " & ex.Message, DLLogger.LogSeverity_Enum.Warning, "SqlLib")
             End If
         End Try
         _status = status

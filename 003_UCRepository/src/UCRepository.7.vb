@@ -153,6 +153,7 @@ Partial Public Class UCRepository
 					' GroupNumberDisplay is set to.
 					Dim newImage As Image = CType(TreeView1.ImageList.Images("Group_Yellow"), Bitmap)
 					newImage = embedNumberInIcon(DT.Rows.Count, newImage)
+					TreeView1.ImageList.Images.RemoveByKey("Group_All")
 					TreeView1.ImageList.Images.Add("Group_All", newImage)
 
 					With tNode

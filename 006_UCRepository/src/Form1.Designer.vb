@@ -22,7 +22,7 @@ Partial Class Form1
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.UcRepositoryAddGroup1 = New UCRepository.ucRepositoryAddGroup()
+        Me.UcRepositoryAddGroup1 = New Global.UCRepository.ucRepositoryAddGroup()
         Me.SuspendLayout()
         '
         'UcRepositoryAddGroup1
@@ -54,5 +54,5 @@ Partial Class Form1
 
     End Sub
 
-    Friend WithEvents UcRepositoryAddGroup1 As UCRepository.ucRepositoryAddGroup
+    Friend WithEvents UcRepositoryAddGroup1 As Global.UCRepository.ucRepositoryAddGroup
 End Class

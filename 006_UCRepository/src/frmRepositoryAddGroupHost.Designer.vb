@@ -23,7 +23,7 @@ Partial Class frmRepositoryAddGroupHost
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmRepositoryAddGroupHost))
-        Me.UcRepositoryAddGroup1 = New UCRepository.ucRepositoryAddGroup()
+        Me.UcRepositoryAddGroup1 = New Global.UCRepository.ucRepositoryAddGroup()
         Me.SuspendLayout()
         '
         'UcRepositoryAddGroup1
@@ -56,5 +56,5 @@ Partial Class frmRepositoryAddGroupHost
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents UcRepositoryAddGroup1 As UCRepository.ucRepositoryAddGroup
+    Friend WithEvents UcRepositoryAddGroup1 As Global.UCRepository.ucRepositoryAddGroup
 End Class

@@ -22,7 +22,7 @@ Partial Class frmRepositoryConfigHost
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.UcRepositoryConfig1 = New UCRepository.UCRepositoryConfig()
+        Me.UcRepositoryConfig1 = New Global.UCRepository.UCRepositoryConfig()
         Me.SuspendLayout()
         '
         'UcRepositoryConfig1

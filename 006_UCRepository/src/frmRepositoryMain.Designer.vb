@@ -62,7 +62,7 @@ Partial Class frmRepositoryMain
         Me.UcRepository1.OKButtonVisible = True
         DlRepositoryCollection2.ConnectionSettings = CType(resources.GetObject("DlRepositoryCollection2.ConnectionSettings"), GalteZa.SQLLibConnectionSettings)
         DlRepositoryCollection2.MyLogger = Nothing
-        DlRepositoryCollection2.Source_Type = GalteZaRepository.Repository.DLRepositoryCollection.Repository_Source_Type_Enum.ms_Credential_Management
+        DlRepositoryCollection2.Source_Type = GalteZaRepository.Repository.DLRepositoryCollection.Repository_Source_Type_Enum.Repository_Source_Type_Database
         DlRepositoryCollection2.WR = CType(Nothing, GalteZa.Common.DLProjectWrapper)
         DlRepositoryCollection2.XMLFileLocation = ""
         Me.UcRepository1.RepositoryItems = DlRepositoryCollection2

@@ -210,6 +210,15 @@ Public Class frmRepositoryMain
         Me.Cursor = Cursors.Default
 
     End Sub
+    Private Sub UcRepository1_RepositoryRequestDatabaseInfo(SqlLibControl As SqlLib, DatabaseName As String, RepositoryCollection As GalteZaRepository.Repository.DLRepositoryCollection) Handles UcRepository1.RepositoryRequestDatabaseInfo
+        Dim properties As New DLDatabaseProperties With {.Dock = DockStyle.Fill, .sqlLibControl = SqlLibControl, .pw = New DLProjectWrapper(UcRepository1.LoggerObject)}
+        SqlLibControl.Settings.Database = DatabaseName
+        Dim frm As New Form With {.Text = DatabaseName, .FormBorderStyle = FormBorderStyle.None, .ClientSize = properties.Size,
+                                  .StartPosition = FormStartPosition.Manual, .Left = Left + Width, .Top = Top}
+        frm.Controls.Add(properties)
+        frm.Show()
+        properties.LoadData()
+    End Sub
     Private Sub ConfigForm_AskingToCreateRepository(sqlConn As SqlLib) Handles ConfigForm.AskingToCreateRepository
         UcRepository1.DeployRepositoryDatabase(sqlConn)
     End Sub

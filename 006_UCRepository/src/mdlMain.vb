@@ -9,6 +9,19 @@ Module mdlMain
     ''' </summary>
     Public Reg As New DLRegistry
 
+    ''' <summary>
+    ''' The repository window; the servers it is asked to select are written to standard output.
+    ''' </summary>
+    <STAThread>
+    Public Sub Main()
+        InitLog()
+        Application.EnableVisualStyles()
+        Dim main As New frmRepositoryMain(MyLogger)
+        AddHandler main.RepositoryItemSelected, Sub(type, server, group) Console.WriteLine(server.serverLogicalname & vbTab & server.serverAddress)
+        AddHandler main.RepositoryItemsSelected, Sub(type, servers) servers.ForEach(Sub(s) Console.WriteLine(s.serverLogicalname & vbTab & s.serverAddress))
+        Application.Run(main)
+    End Sub
+
     Public Sub InitLog(Optional ByVal currentLogger As DLLogger = Nothing)
         Try
             With MyLogger

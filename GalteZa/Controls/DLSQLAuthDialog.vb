@@ -30,6 +30,7 @@ Namespace Global.GalteZaUC.UserControls
         Private ReadOnly _sql As New GalteZa.SqlLib
         Private _applying As Boolean
         Private _dialogType As DialogTypeEnum = DialogTypeEnum.DatabaseTable
+        Private _showServerType As Boolean = True
 
         Public Sub New()
             cboServerType.Items.AddRange({"SQL Server", "MySQL", "PostgreSQL"})
@@ -40,19 +41,32 @@ Namespace Global.GalteZaUC.UserControls
                 (New Label With {.Text = "&Authentication:", .AutoSize = True}, cboAuthentication),
                 (New Label With {.Text = "&User name:", .AutoSize = True}, txtUsername), (New Label With {.Text = "&Password:", .AutoSize = True}, txtPassword),
                 (lblDatabase, cboDatabase)}
-            For i As Integer = 0 To rows.Count - 1
-                rows(i).Label.Location = New Point(4, 8 + i * 28)
-                rows(i).Field.Location = New Point(130, 4 + i * 28)
-                rows(i).Field.Width = 200
-                rows(i).Field.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
-                Controls.Add(rows(i).Label)
-                Controls.Add(rows(i).Field)
+            _rows = rows
+            Size = New Size(340, 40 + rows.Count * 28)
+            For Each r In rows
+                r.Field.Width = 200
+                r.Field.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
+                Controls.Add(r.Label)
+                Controls.Add(r.Field)
             Next
-            btnTest.Location = New Point(130, 4 + rows.Count * 28)
-            lblResult.Location = New Point(260, 10 + rows.Count * 28)
             Controls.AddRange({btnTest, lblResult, _working})
+            Relayout()
             _sql.Settings = New GalteZa.SQLLibConnectionSettings
             ApplySettingsToUI()
+        End Sub
+
+        Private ReadOnly _rows As List(Of (Label As Control, Field As Control))
+
+        ''' <summary>Stacks the rows that are shown, then the test button and its result.</summary>
+        Private Sub Relayout()
+            Dim y As Integer = 4
+            For Each r In _rows.Where(Function(x) Not (x.Field Is cboServerType AndAlso Not _showServerType) AndAlso Not (x.Field Is cboDatabase AndAlso _dialogType = DialogTypeEnum.NO_DATABASE))
+                r.Label.Top = y + 4
+                r.Field.Location = New Point(130, y)
+                y += 28
+            Next
+            btnTest.Location = New Point(130, y)
+            lblResult.Location = New Point(130 + btnTest.Width + 8, y + 6)
         End Sub
 
 #Region "Properties"
@@ -100,6 +114,7 @@ Namespace Global.GalteZaUC.UserControls
                 _dialogType = value
                 lblDatabase.Visible = value <> DialogTypeEnum.NO_DATABASE
                 cboDatabase.Visible = lblDatabase.Visible
+                Relayout()
             End Set
         End Property
 
@@ -126,11 +141,13 @@ Namespace Global.GalteZaUC.UserControls
 
         Public Property ShowServerType As Boolean
             Get
-                Return cboServerType.Visible
+                Return _showServerType
             End Get
             Set(value As Boolean)
+                _showServerType = value
                 cboServerType.Visible = value
                 lblServerType.Visible = value
+                Relayout()
             End Set
         End Property
 

@@ -12,10 +12,10 @@ Namespace Global.GalteZaUC.UserControls
 
         Private ReadOnly _buttons As New FlowLayoutPanel With {.Dock = DockStyle.Right, .AutoSize = True, .FlowDirection = FlowDirection.RightToLeft, .WrapContents = False, .BackColor = Color.Transparent, .Margin = New Padding(0)}
         Private ReadOnly _close As DLAlphaButton = NewButton("X", "Close")
-        Private ReadOnly _max As DLAlphaButton = NewButton("□", "Maximise")
+        Private ReadOnly _max As DLAlphaButton = NewButton("[]", "Maximise")
         Private ReadOnly _min As DLAlphaButton = NewButton("_", "Minimise")
-        Private ReadOnly _shade As DLAlphaButton = NewButton("▲", "Shade")
-        Private ReadOnly _menu As DLAlphaButton = NewButton("≡", "Window menu")
+        Private ReadOnly _shade As DLAlphaButton = NewButton("^", "Shade")
+        Private ReadOnly _menu As DLAlphaButton = NewButton("=", "Window menu")
         Private _dragFrom As Point?
         Private _hover As Boolean
         Private _shadedHeight As Integer
@@ -207,8 +207,15 @@ Namespace Global.GalteZaUC.UserControls
         Public Property IsDockingWindow As Boolean
         ''' <summary>The parent form stays on top while it is dragged.</summary>
         Public Property TopMostPreview As Boolean
-        ''' <summary>Sits at the top of its parent, across its whole width.</summary>
+        ''' <summary>Stretches with its parent's width.</summary>
         Public Property AnchorInParentWindow As Boolean
+            Get
+                Return Anchor = (AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right)
+            End Get
+            Set(value As Boolean)
+                If value Then Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
+            End Set
+        End Property
         ''' <summary>When set, the close button only raises Close_MouseClick.</summary>
         Public Property OverrideAutoEvent_Close As Boolean
 
@@ -234,15 +241,6 @@ Namespace Global.GalteZaUC.UserControls
             Else
                 ParentForm.Height = _shadedHeight
                 _shadedHeight = 0
-            End If
-        End Sub
-
-        Protected Overrides Sub OnParentChanged(e As EventArgs)
-            MyBase.OnParentChanged(e)
-            If AnchorInParentWindow AndAlso Parent IsNot Nothing Then
-                Location = Point.Empty
-                Width = Parent.ClientSize.Width
-                Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
             End If
         End Sub
 
@@ -331,20 +329,19 @@ Namespace Global.GalteZaUC.UserControls
 
         ''' <summary>Keeps the grip in its parent's lower right corner.</summary>
         Public Property AnchorInParentWindow As Boolean
+            Get
+                Return Anchor = (AnchorStyles.Bottom Or AnchorStyles.Right)
+            End Get
+            Set(value As Boolean)
+                If value Then Anchor = AnchorStyles.Bottom Or AnchorStyles.Right
+            End Set
+        End Property
         ''' <summary>The number of grip dots a side.</summary>
         Public Property IconStyle As Integer = 3
         ''' <summary>Lets the application catch up after each step of the resize.</summary>
         Public Property MoveDoEvents As Boolean
         ''' <summary>Redraws the form after each step of the resize.</summary>
         Public Property MoveRefresh As Boolean = True
-
-        Protected Overrides Sub OnParentChanged(e As EventArgs)
-            MyBase.OnParentChanged(e)
-            If AnchorInParentWindow AndAlso Parent IsNot Nothing Then
-                Location = New Point(Parent.ClientSize.Width - Width, Parent.ClientSize.Height - Height)
-                Anchor = AnchorStyles.Bottom Or AnchorStyles.Right
-            End If
-        End Sub
 
         Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
             MyBase.OnMouseDown(e)

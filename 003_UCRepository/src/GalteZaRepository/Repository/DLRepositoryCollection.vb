@@ -562,8 +562,7 @@ Namespace GalteZaRepository.Repository
         End Function
 
         ''' <summary>
-        ''' Same lookup as serverLoad, mapped straight into connection settings. The port is not
-        ''' copied here.
+        ''' Same lookup as serverLoad, mapped straight into connection settings.
         ''' </summary>
         Public Function serverLoadSQLLibConnectionSettings(Optional ServerGuid As Guid = Nothing, Optional serverAddress As String = Nothing, Optional serverLogicalName As String = Nothing) As SQLLibConnectionSettings
             Dim _returnServer As New SQLLibConnectionSettings
@@ -604,6 +603,7 @@ Namespace GalteZaRepository.Repository
                             _returnServer.Server_Type = .Item("ServerTypeEnum")
                         End If
 
+                        _returnServer.Server_Port = .Item("Port")
                         _returnServer.Server_Protocol = DirectCast([Enum].Parse(GetType(GalteZa.SQLLibConnectionSettings.Server_Protocol_Enum), CStr(.Item("protocol"))), GalteZa.SQLLibConnectionSettings.Server_Protocol_Enum)
                         _returnServer.Encrypt = .Item("Encrypt")
 
@@ -704,6 +704,7 @@ Namespace GalteZaRepository.Repository
                         End If
                     End If
                     _returnServerDetails.Server_Address = .Item("serverAddress")
+                    _returnServerDetails.Server_Port = .Item("Port")
 
                     _returnServerDetails.Authentication_Type = DirectCast([Enum].Parse(GetType(GalteZa.SQLLibConnectionSettings.Authentication_Type_Enum), CStr(.Item("AuthenticationTypeValue"))), GalteZa.SQLLibConnectionSettings.Authentication_Type_Enum)
                     _returnServerDetails.Username = _MyConnection.IsNullDb(.Item("serverUsername"), "")

@@ -455,9 +455,9 @@ Partial Public Class UCRepository
 
 
     ''' <summary>
-    ''' Unlike GetSelectedItemByImageKeyRecursive, this needs the ImageKey to equal one of the five
-    ''' lowercase names exactly. It climbs the parents until one matches. Returns Nothing when no
-    ''' node on the path matches.
+    ''' Unlike GetSelectedItemByImageKeyRecursive, this needs the ImageKey to start with one of the five
+    ''' names, in any case ("Server_Online" is a server, "Group3" a group). It climbs the parents until
+    ''' one matches. Returns Nothing when no node on the path matches.
     ''' </summary>
     Private Function findFirstKnownImageType(ByVal SelectedItem As TreeNode) As String
         Dim retval As String = Nothing
@@ -466,7 +466,7 @@ Partial Public Class UCRepository
 
         ' A Nothing SelectedItem throws here when the lambda reads ImageKey. Called from
         ' SetSelectedItemPath, that exception lands in its Catch and is logged.
-        Dim ncnt As Integer = Array.FindIndex(aryImageTypes, Function(x) x = SelectedItem.ImageKey)
+        Dim ncnt As Integer = Array.FindIndex(aryImageTypes, Function(x) SelectedItem.ImageKey.StartsWith(x, StringComparison.OrdinalIgnoreCase))
         If ncnt >= 0 Then
             retval = aryImageTypes(ncnt)
         ElseIf SelectedItem.Parent IsNot Nothing Then

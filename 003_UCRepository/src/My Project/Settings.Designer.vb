@@ -107,10 +107,10 @@ Namespace My
             "GO" & vbCrLf & _
             "CREATE PROCEDURE serverLoad @ServerGuid uniqueidentifier = NULL, @serverAddress nvarchar(255) = NULL, @serverLogicalName nvarchar(255) = NULL" & vbCrLf & _
             "AS" & vbCrLf & _
+            "/* Any of the values given finds the server; a match on the name comes first. */" & vbCrLf & _
             "SELECT TOP 1 * FROM ServerDetails" & vbCrLf & _
-            "WHERE (@ServerGuid IS NULL OR ServerGuid = @ServerGuid)" & vbCrLf & _
-            "    AND (@serverAddress IS NULL OR ServerAddress = @serverAddress)" & vbCrLf & _
-            "    AND (@serverLogicalName IS NULL OR ServerLogicalName = @serverLogicalName)" & vbCrLf & _
+            "WHERE ServerGuid = @ServerGuid OR ServerAddress = @serverAddress OR ServerLogicalName = @serverLogicalName" & vbCrLf & _
+            "ORDER BY CASE WHEN ServerLogicalName = @serverLogicalName THEN 0 ELSE 1 END" & vbCrLf & _
             "GO" & vbCrLf & _
             "IF OBJECT_ID('serverSave') IS NOT NULL DROP PROCEDURE serverSave" & vbCrLf & _
             "GO" & vbCrLf & _

@@ -142,7 +142,7 @@ Partial Public Class UCRepository
     ''' Handles clause reacts to it.
     ''' </summary>
     Private DLRepositoryCollection As GalteZaRepository.Repository.DLRepositoryCollection
-    Private FillDatabaseObjects As List(Of FillDatabaseObjectsStruct)
+    Private FillDatabaseObjects As New List(Of FillDatabaseObjectsStruct)
 
     'UCRepository overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _

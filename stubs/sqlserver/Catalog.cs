@@ -112,8 +112,8 @@ public static class Catalog
                     cmd.CommandText = $"SELECT COUNT(*), IFNULL(SUM({size} + 9), 0) FROM main.{table}";
                     using var r = cmd.ExecuteReader();
                     r.Read();
-                    long rows = r.GetInt64(0), used = (r.GetInt64(1) + 8191) / 8192 + 1;
-                    list.Add(new object[] { o[1], i == 0 ? 0L : i + 1L, rows, used, (used + 7) / 8 * 8 });
+                    long rows = r.GetInt64(0), used = Math.Max(1, (r.GetInt64(1) + 8191) / 8192);
+                    list.Add(new object[] { o[1], i == 0 ? 0L : i + 1L, rows, used, used });
                 }
             }
             return list;

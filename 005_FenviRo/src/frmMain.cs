@@ -2,7 +2,7 @@ using Ascend.Windows.Forms;
 using GalteZa;
 using GalteZa.Common;
 using GalteZa.DLCoreEngineCs.Common;
-using GalteZa.DLLogger;
+using static GalteZa.DLLogger;
 using System;
 using System.Collections.Generic;
 using System.Diagnostics;

@@ -1,0 +1,24 @@
+#!/usr/bin/env bash
+# Starts the launcher (005) under Xvfb (unless DISPLAY is set), with its arguments. The programs it
+# starts are the recording stand-in stubs/programs/record (their calls go to $STUB_LOG): links to it
+# named after each program are put first on PATH, SSMS is registered under App Paths, and the
+# products named in PRODUCTS (default "ClipTable LogTableViewer"; "" for none) are registered as
+# installed. Example: ./run-launcher.sh /fakenotinstalled=true
+set -u
+cd "$(dirname "$0")"
+root=$(pwd)
+[ -f 005_FenviRo/src/bin/Debug/net48/FenviRo.exe ] || dotnet build BackEnd.sln -v q -nologo -clp:ErrorsOnly || exit 1
+bin=$(mktemp -d)
+for p in powershell xdg-open mstsc Ssms.exe Profiler.exe ClipTable.exe DatabaseFileExplorer.exe LogTableViewer.exe SqlTableZip.exe \
+         SuperBulkCopy.exe SqlStripes.exe DCC.exe LoggerConsole.exe; do
+  ln -s "$root/stubs/programs/record" "$bin/$p"
+done
+export PATH="$bin:$PATH" MONO_IOMAP=all
+reg="Microsoft.Win32.Registry.CurrentUser.CreateSubKey"
+code="$reg(@\"Software\\Microsoft\\Windows\\CurrentVersion\\App Paths\\Ssms.exe\").SetValue(\"\", \"$bin/Ssms.exe\");"
+for p in ${PRODUCTS-ClipTable LogTableViewer}; do
+  code="$code $reg(@\"Software\\GalteZa\\$p\").SetValue(\"ExecutablePath\", \"$bin/$p.exe\");"
+done
+csharp -e "$code" >/dev/null
+cd 005_FenviRo/src/bin/Debug/net48
+if [ -n "${DISPLAY:-}" ]; then mono FenviRo.exe "$@"; else xvfb-run -a -s "-screen 0 1280x900x24" mono FenviRo.exe "$@"; fi

@@ -358,11 +358,14 @@ Public Class SqlLib
         Return args & $" {prefix}U ""{Settings.Username}"""
     End Function
 
-    ''' <summary>SQL Server Management Studio's command line for this server; "" when it is not installed.</summary>
+    ''' <summary>
+    ''' SQL Server Management Studio's command line for this server (its bare path when no server is
+    ''' set); "" when it is not installed.
+    ''' </summary>
     Public Function getSSMSLaunchString() As String
         Dim ssms As String = FindTool("Ssms.exe")
-        If ssms = "" Then Return ""
-        Return $"""{ssms}""" & If(Settings.Server_Address Is Nothing, "", ToolArguments("-") & $" -d ""{Settings.Database}""")
+        If ssms = "" OrElse Settings.Server_Address Is Nothing Then Return ssms
+        Return $"""{ssms}""" & ToolArguments("-") & $" -d ""{Settings.Database}"""
     End Function
 
     ''' <summary>SQL Server Profiler's command line for this server; "" when it is not installed.</summary>

@@ -1,0 +1,113 @@
+Imports System.Reflection
+Imports GalteZaUC.UserControls
+Imports UCRepository
+
+''' <summary>A stand-in with a deployed repository holding one server, and the window's registry values pointing at it.</summary>
+Public Class HostFixture
+    Inherits StandIn
+
+    Public ReadOnly Window As frmRepositoryMain
+
+    Public Sub New()
+        mdlMain.InitLog()
+        Dim control As New Global.UCRepository.UCRepository With {.LoggerObject = New DLLogger With {.LogType = DLLogger.Log_To.None}}
+        control.RepositoryItems.ConnectionSettings = Settings()
+        control.DeployRepositoryDatabase(New SqlLib With {.Settings = Settings()})
+        Dim reg As New DLRegistry With {.AppName = "MainRepository"}
+        reg.SetValue("Server_Address", "127.0.0.1," & Port)
+        reg.SetValue("Password", Password)
+        reg.SetValue("InstantGroups", "False")
+        Dim c As New GalteZaRepository.Repository.DLRepositoryCollection With {.ConnectionSettings = Settings(database:="DLRepository")}
+        c.ServerSave("Local", New SQLLibConnectionSettings With {.Server_Address = "127.0.0.1", .Server_Port = Port, .Username = "sa", .Password = Password, .Database = "master"})
+        Window = New frmRepositoryMain(New DLLogger With {.LogType = DLLogger.Log_To.None})
+        Window.Show()
+    End Sub
+
+    Public Function Tree() As DLTreeViewExtender
+        Return CType(Window.UcRepository1.Controls.Find("TreeView1", True)(0), DLTreeViewExtender)
+    End Function
+
+    Public Function Control(Of T As Control)(parent As Control, name As String) As T
+        Return CType(parent.Controls.Find(name, True)(0), T)
+    End Function
+
+    Public Sub Raise(handler As String, ParamArray args() As Object)
+        GetType(frmRepositoryMain).GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Window, args)
+    End Sub
+End Class
+
+Public Class HostTests
+    Implements IClassFixture(Of HostFixture)
+
+    Private ReadOnly _f As HostFixture
+
+    Public Sub New(f As HostFixture)
+        _f = f
+    End Sub
+
+    Private Function SelectServer() As TreeNode
+        Dim node As TreeNode = _f.Tree().Nodes("<All>").Nodes("Local")
+        _f.Tree().SelectedNode = node
+        Return node
+    End Function
+
+    <Fact>
+    Public Sub Start_FillsTheTreeFromTheRepository()
+        Assert.NotNull(SelectServer())
+        Assert.Equal("127.0.0.1", SelectServer().Tag)
+    End Sub
+
+    <Fact>
+    Public Sub EditServer_LoadsItsDetailsAndSavesChanges()
+        SelectServer()
+        _f.Raise("UcRepository1_RepositoryRequestAddEditServerWindow", False, "Local", "Local", _f.Window.UcRepository1.RepositoryItems)
+        Dim dialog As frmAddNewServerDialog = Application.OpenForms.OfType(Of frmAddNewServerDialog).Last()
+        Dim auth As DLSQLAuthDialog = dialog.UcRepositoryAddServer1.Controls.OfType(Of DLSQLAuthDialog).First()
+        Assert.Equal(CLng(_f.Port), auth.ConnectionSettings.Server_Port)
+        _f.Control(Of TextBox)(dialog, "txtServerComments").Text = "edited"
+        _f.Control(Of Ascend.Windows.Forms.DLAlphaButton)(dialog, "btnSaveAndClose").PerformClick(New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+        Assert.True(dialog.IsDisposed)
+        Assert.Equal("edited", _f.Window.UcRepository1.RepositoryItems.serverLoad(Nothing, Nothing, "Local").serverComments)
+    End Sub
+
+    <Fact>
+    Public Sub ServerInfo_ShowsTheServersDetails()
+        _f.Raise("UcRepository1_RepositoryRequestServerInfo", "Local", _f.Window.UcRepository1.RepositoryItems)
+        Dim info As frmRepositoryServerInfo = Application.OpenForms.OfType(Of frmRepositoryServerInfo).Last()
+        Assert.StartsWith("Microsoft SQL Server", _f.Control(Of Label)(info, "lblSQLVersion").Text)
+        Assert.Equal(Environment.ProcessorCount.ToString, _f.Control(Of Label)(info, "lblNumOfCPU").Text)
+        info.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub DatabaseInfo_ShowsTheDatabaseProperties()
+        Dim sql As New SqlLib With {.Settings = _f.Settings()}
+        _f.Raise("UcRepository1_RepositoryRequestDatabaseInfo", sql, "DLRepository", _f.Window.UcRepository1.RepositoryItems)
+        Dim properties As DLDatabaseProperties = Application.OpenForms.Cast(Of Form).SelectMany(Function(f) f.Controls.OfType(Of DLDatabaseProperties)).Last()
+        Assert.Equal("DLRepository", _f.Control(Of Label)(properties, "lblDatabaseName").Text)
+        Assert.Equal("SIMPLE", _f.Control(Of Label)(properties, "lblRecoveryModel").Text)
+        properties.FindForm().Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ConnectWith_LaunchesTheToolsWithTheServer()
+        Dim log As String = Path.GetTempFileName()
+        Environment.SetEnvironmentVariable("STUB_LOG", log)
+        Dim record As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", "stubs", "programs", "record"))
+        Using key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\App Paths\Ssms.exe")
+            key.SetValue("", record)
+        End Using
+        Call New GalteZa.Common.DLProjectWrapper().InitReg("ClipTable", record)
+        SelectServer()
+        Dim items As List(Of ToolStripItem) = _f.Window.TreeContextMenu.Items.OfType(Of ToolStripMenuItem).SelectMany(Function(i) i.DropDownItems.Cast(Of ToolStripItem)).ToList()
+        items.First(Function(i) i.Name = "cMenu_Connect_SSMS").PerformClick()
+        items.First(Function(i) i.Name = "cMenu_Connect_ClipTable").PerformClick()
+        Dim guid As Guid = _f.Window.UcRepository1.RepositoryItems.serverLoad(Nothing, Nothing, "Local").serverGuid
+        For i As Integer = 1 To 50
+            If File.ReadAllLines(log).Length >= 2 Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.Equal({$"record -S 127.0.0.1,{_f.Port} -U sa -d master", $"record /connect:{{{guid}}}"}, File.ReadAllLines(log))
+    End Sub
+
+End Class

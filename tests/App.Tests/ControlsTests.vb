@@ -41,4 +41,16 @@ Public Class ControlsTests
         Assert.Equal(links.wwwLink, buttons.First(Function(b) b.Name = "btnWWW").AlphaToolTip)
     End Sub
 
+    <Fact>
+    Public Sub AboutContainer_ShowsTitleAndVersion_AndServerInfoReportsNoWmi()
+        Dim about As New DLAboutContainer With {.ProductTitle = "Back end", .ProductDisplayVersion = "1.2", .RegistrationVisible = True}
+        Assert.Equal("Back end", about.ProductTitle)
+        Assert.Equal("v1.2", about.ProductDisplayVersion)
+        about.ProductDisplayVersion = "v2"
+        Assert.Equal("v2", about.ProductDisplayVersion)
+        Dim info As New ucServerInfo(New GalteZa.SqlLib With {.Settings = New GalteZa.SQLLibConnectionSettings With {.Server_Address = "127.0.0.1"}})
+        Assert.False(info.IsWmiEnabled())
+        Assert.ThrowsAny(Of Exception)(Function() info.ExecuteWmiQuery("SELECT Name FROM Win32_Processor"))
+    End Sub
+
 End Class

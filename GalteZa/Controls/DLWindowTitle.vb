@@ -34,7 +34,7 @@ Namespace Global.GalteZaUC.UserControls
         End Sub
 
         Private Shared Function NewButton(caption As String, tip As String) As DLAlphaButton
-            Return New DLAlphaButton With {.Caption = caption, .AlphaToolTip = tip, .Width = 18, .Dock = DockStyle.Right, .Margin = New Padding(1),
+            Return New DLAlphaButton With {.Caption = caption, .AlphaToolTip = tip, .Width = 18, .Margin = New Padding(1),
                 .ButtonBorder = New Border(0), .GradientHighColor = Color.White, .GradientLowColor = Color.Gainsboro, .TabStop = False}
         End Function
 
@@ -244,6 +244,13 @@ Namespace Global.GalteZaUC.UserControls
             End If
         End Sub
 
+        Protected Overrides Sub OnSizeChanged(e As EventArgs)
+            MyBase.OnSizeChanged(e)
+            For Each b As DLAlphaButton In _buttons.Controls
+                b.Height = Math.Max(1, Height - 2)
+            Next
+        End Sub
+
         Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
             MyBase.OnMouseDown(e)
             If e.Button = MouseButtons.Left AndAlso Moveable AndAlso Not IsDockingWindow AndAlso ParentForm IsNot Nothing Then
@@ -441,7 +448,7 @@ Namespace Global.GalteZaUC.UserControls
             If Visible AndAlso e.KeyCode = Keys.Down AndAlso _list.Items.Count > 0 Then
                 _list.Focus()
                 _list.SelectedIndex = 0
-            ElseIf e.KeyCode = Keys.Escape Then
+            ElseIf e.KeyCode = Keys.Escape OrElse e.KeyCode = Keys.Enter Then
                 Visible = False
             End If
         End Sub

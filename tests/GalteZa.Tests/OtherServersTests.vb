@@ -10,20 +10,14 @@ Public Class OtherServersTests
             .Database = If(type = SQLLibConnectionSettings.Server_Type_Enum.MySQL, "mysql", "postgres")}}
     End Function
 
-    <Fact>
-    Public Sub MySql_StatusAndVersion()
-        Dim sql As SqlLib = Server(SQLLibConnectionSettings.Server_Type_Enum.MySQL, "MARIADB_PORT")
-        Assert.Equal(SqlLib.Connection_Status_Enum.Connected, sql.ValidateConnectionStatus())
-        Assert.Matches("^MySQL \d+\.\d+.*MariaDB", sql.SQLServerVersionString)
-        Assert.Equal(SqlLib.Connection_Status_Enum.LoginFailed, Server(SQLLibConnectionSettings.Server_Type_Enum.MySQL, "MARIADB_PORT", "wrong").ValidateConnectionStatus())
-    End Sub
-
-    <Fact>
-    Public Sub PostgreSql_StatusAndVersion()
-        Dim sql As SqlLib = Server(SQLLibConnectionSettings.Server_Type_Enum.Postgresql, "POSTGRES_PORT")
+    <Theory>
+    <InlineData(SQLLibConnectionSettings.Server_Type_Enum.MySQL, "MARIADB_PORT", "^MySQL \d+\.\d+.*MariaDB")>
+    <InlineData(SQLLibConnectionSettings.Server_Type_Enum.Postgresql, "POSTGRES_PORT", "^PostgreSQL \d+\.\d+")>
+    Public Sub StatusVersionAndLoginFailure(type As SQLLibConnectionSettings.Server_Type_Enum, port As String, version As String)
+        Dim sql As SqlLib = Server(type, port)
         Assert.Equal(SqlLib.Connection_Status_Enum.Connected, sql.ValidateConnectionStatusAsync())
-        Assert.Matches("^PostgreSQL \d+\.\d+", sql.SQLServerVersionString)
-        Assert.Equal(SqlLib.Connection_Status_Enum.LoginFailed, Server(SQLLibConnectionSettings.Server_Type_Enum.PostGrest, "POSTGRES_PORT", "wrong").ValidateConnectionStatus())
+        Assert.Matches(version, sql.SQLServerVersionString)
+        Assert.Equal(SqlLib.Connection_Status_Enum.LoginFailed, Server(type, port, "wrong").ValidateConnectionStatus())
     End Sub
 
 End Class

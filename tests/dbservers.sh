@@ -16,7 +16,7 @@ chown postgres "$dbdir/pg" "$dbdir/pgsock" "$dbdir/pgpass"
 runuser -u postgres -- "$pg/initdb" -D "$dbdir/pg" -U tester --pwfile="$dbdir/pgpass" --auth=scram-sha-256 >/dev/null
 runuser -u postgres -- "$pg/pg_ctl" -D "$dbdir/pg" -l "$dbdir/pgsock/pg.log" -w \
   -o "-p $POSTGRES_PORT -k $dbdir/pgsock -c listen_addresses=127.0.0.1" start >/dev/null
-for i in $(seq 100); do [ -S "$dbdir/maria.sock" ] && break; sleep 0.2; done
+for i in $(seq 300); do mariadb --socket="$dbdir/maria.sock" -uroot -e "SELECT 1" >/dev/null 2>&1 && break; sleep 0.2; done
 mariadb --socket="$dbdir/maria.sock" -uroot -e "CREATE USER 'tester'@'127.0.0.1' IDENTIFIED BY '$DBSERVERS_PASSWORD'; GRANT ALL ON *.* TO 'tester'@'127.0.0.1';"
 
 stop_dbservers() {

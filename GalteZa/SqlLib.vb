@@ -201,7 +201,7 @@ Public Class SqlLib
     ''' databaseName when given). Stops at the first failing batch when stopOnError is set.
     ''' </summary>
     Public Function ExecuteBatchCommands(commands As String, separator As String, Optional stopOnError As Boolean = True, Optional databaseName As String = Nothing) As Boolean
-        Dim batches As List(Of String) = (commands & vbCrLf).Replace(vbCrLf & "GO" & vbCrLf & vbCrLf, separator & vbCrLf).Split({separator}, StringSplitOptions.None) _
+        Dim batches As List(Of String) = (commands & vbCrLf).Split({separator}, StringSplitOptions.None) _
             .Select(Function(b) b.Trim()).Where(Function(b) b <> "").ToList()
         Dim success As Boolean = True
         Try

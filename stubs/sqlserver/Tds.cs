@@ -18,7 +18,6 @@ public class TdsWriter
     readonly BinaryWriter _w;
     public TdsWriter() { _w = new BinaryWriter(_buf, Encoding.Unicode); }
 
-    void BVarChar(string s) { s ??= ""; _w.Write((byte)s.Length); _w.Write(Encoding.Unicode.GetBytes(s)); }
     byte[] Build(Action<BinaryWriter> body)
     {
         using var ms = new MemoryStream();
@@ -82,7 +81,7 @@ public class TdsWriter
                 case "varbinary": _w.Write((byte)0xA5); _w.Write((ushort)0xFFFF); break;
                 default: _w.Write((byte)0xE7); _w.Write((ushort)0xFFFF); _w.Write(Collation); break;
             }
-            BVarChar(c.Name);
+            BV(_w, c.Name);
         }
         foreach (var row in rows)
         {

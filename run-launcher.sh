@@ -3,7 +3,9 @@
 # starts are the recording stand-in stubs/programs/record (their calls go to $STUB_LOG): links to it
 # named after each program are put first on PATH, SSMS is registered under App Paths, and the
 # products named in PRODUCTS (default "ClipTable LogTableViewer"; "" for none) are registered as
-# installed. Example: ./run-launcher.sh /fakenotinstalled=true
+# installed. Mono here never hands a web page to xdg-open; it only looks for the address as a
+# program on PATH, so the pages the launcher opens are links to the stand-in at those paths: the
+# maker's site in $bin, each product's page in $bin/pages. Example: ./run-launcher.sh /fakenotinstalled=true
 set -u
 cd "$(dirname "$0")"
 root=$(pwd)
@@ -13,7 +15,12 @@ for p in powershell xdg-open mstsc Ssms.exe Profiler.exe ClipTable.exe DatabaseF
          SuperBulkCopy.exe SqlStripes.exe DCC.exe LoggerConsole.exe; do
   ln -s "$root/stubs/programs/record" "$bin/$p"
 done
-export PATH="$bin:$PATH" MONO_IOMAP=all
+mkdir -p "$bin/http:" "$bin/pages/http:/galteza.com"
+ln -s "$root/stubs/programs/record" "$bin/http:/galteza.com"
+for p in cliptable databasefileexplorer logtableviewer sqltablezip superbulkcopy sqlstripes dcc loggerconsole; do
+  ln -s "$root/stubs/programs/record" "$bin/pages/http:/galteza.com/$p"
+done
+export PATH="$bin:$bin/pages:$PATH" MONO_IOMAP=all
 reg="Microsoft.Win32.Registry.CurrentUser.CreateSubKey"
 code="$reg(@\"Software\\Microsoft\\Windows\\CurrentVersion\\App Paths\\Ssms.exe\").SetValue(\"\", \"$bin/Ssms.exe\");"
 for p in ${PRODUCTS-ClipTable LogTableViewer}; do

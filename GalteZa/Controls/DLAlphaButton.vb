@@ -25,6 +25,8 @@ Namespace Global.Ascend.Windows.Forms
         Private _image As Image
 
         Public Sub New()
+            SetStyle(ControlStyles.Selectable, True)
+            TabStop = True
             Alpha = AlphaMin
         End Sub
 
@@ -205,6 +207,11 @@ Namespace Global.Ascend.Windows.Forms
 
         Protected Overrides Sub OnGotFocus(e As EventArgs)
             MyBase.OnGotFocus(e)
+            Invalidate()
+        End Sub
+
+        Protected Overrides Sub OnLostFocus(e As EventArgs)
+            MyBase.OnLostFocus(e)
             Invalidate()
         End Sub
 #End Region

@@ -1,7 +1,8 @@
 Namespace Global.GalteZaUC.UserControls
     ''' <summary>
     ''' A title bar for borderless windows: gradient, icon, title, and close, minimise, maximise,
-    ''' shade and window-menu buttons. Dragging it moves the parent form when Moveable.
+    ''' shade and window-menu buttons. Dragging it moves the parent form when Moveable; a right click
+    ''' opens the window menu.
     ''' </summary>
     <DefaultEvent("Close_MouseClick")>
     Public Class DLWindowTitle
@@ -268,6 +269,7 @@ Namespace Global.GalteZaUC.UserControls
             MyBase.OnMouseUp(e)
             If _dragFrom.HasValue AndAlso TopMostPreview Then ParentForm.TopMost = False
             _dragFrom = Nothing
+            If e.Button = MouseButtons.Right Then WindowMenu?.Show(Me, e.Location)
         End Sub
 
         Protected Overrides Sub OnMouseDoubleClick(e As MouseEventArgs)

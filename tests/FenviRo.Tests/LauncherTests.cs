@@ -20,10 +20,14 @@ namespace FenviRo.Tests
         public LauncherTests()
         {
             var record = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", "stubs", "programs", "record"));
-            foreach (var name in new[] { "powershell", "ClipTable.exe", "Ssms.exe" })
+            // Web pages are found as programs on PATH (see run-launcher.sh): the site in _bin, a product's page in _bin/pages.
+            foreach (var name in new[] { "powershell", "ClipTable.exe", "Ssms.exe", "http:/galteza.com", "pages/http:/galteza.com/logtableviewer" })
+            {
+                Directory.CreateDirectory(Path.GetDirectoryName(Path.Combine(_bin, name)));
                 Process.Start("ln", $"-s \"{record}\" \"{Path.Combine(_bin, name)}\"").WaitForExit();
+            }
             Environment.SetEnvironmentVariable("STUB_LOG", _log);
-            Environment.SetEnvironmentVariable("PATH", _bin + ":" + Environment.GetEnvironmentVariable("PATH"));
+            Environment.SetEnvironmentVariable("PATH", _bin + ":" + _bin + "/pages:" + Environment.GetEnvironmentVariable("PATH"));
             new DLProjectWrapper().InitReg("ClipTable", Path.Combine(_bin, "ClipTable.exe"));
             using (var key = Registry.CurrentUser.CreateSubKey(@"Software\Microsoft\Windows\CurrentVersion\App Paths\Ssms.exe"))
                 key.SetValue("", Path.Combine(_bin, "Ssms.exe"));
@@ -84,6 +88,35 @@ namespace FenviRo.Tests
             }
             for (int i = 0; i < 50 && File.ReadAllLines(_log).Length < 2; i++) System.Threading.Thread.Sleep(100);
             Assert.Equal(new[] { "ClipTable.exe ", "Ssms.exe " }, File.ReadAllLines(_log));
+        }
+
+        [Fact]
+        public void NotInstalledTile_AnsweredYes_OpensItsDownloadPage()
+        {
+            var f = Start();
+            var answer = new Timer { Interval = 200, Enabled = true };
+            answer.Tick += (s, e) =>
+            {
+                var yes = Application.OpenForms.Cast<Form>().SelectMany(box => box.Controls.OfType<Button>()).FirstOrDefault(b => b.Text.Replace("&", "") == "Yes");
+                if (yes == null) return;
+                answer.Stop();
+                yes.PerformClick();
+            };
+            Field<DLAlphaButton>(f, "dlAlphaButtonLogTableViewer").PerformClick(new MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0));
+            Assert.True(f.IsDisposed);
+            Assert.Equal(new[] { "http://galteza.com/logtableviewer " }, Calls());
+        }
+
+        [Fact]
+        public void MenuLinkOpensTheMakersSite_AndEscapeFadesTheLauncherOut()
+        {
+            var f = Start();
+            Field<ToolStripMenuItem>(f, "visitGaltezacomToolStripMenuItem").PerformClick();
+            Assert.Equal(new[] { "http://galteza.com " }, Calls());
+            typeof(frmMain).GetMethod("frmMain_KeyDown", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(f, new object[] { f, new KeyEventArgs(Keys.Escape) });
+            for (int i = 0; i < 100 && f.Visible; i++) { Application.DoEvents(); System.Threading.Thread.Sleep(20); }
+            Assert.False(f.Visible);
+            Close(f);
         }
 
         [Fact]

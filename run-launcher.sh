@@ -11,14 +11,10 @@ cd "$(dirname "$0")"
 root=$(pwd)
 [ -f 005_FenviRo/src/bin/Debug/net48/FenviRo.exe ] || dotnet build BackEnd.sln -v q -nologo -clp:ErrorsOnly || exit 1
 bin=$(mktemp -d)
-for p in powershell xdg-open mstsc Ssms.exe Profiler.exe ClipTable.exe DatabaseFileExplorer.exe LogTableViewer.exe SqlTableZip.exe \
-         SuperBulkCopy.exe SqlStripes.exe DCC.exe LoggerConsole.exe; do
-  ln -s "$root/stubs/programs/record" "$bin/$p"
-done
+products="ClipTable DatabaseFileExplorer LogTableViewer SqlTableZip SuperBulkCopy SqlStripes DCC LoggerConsole"
 mkdir -p "$bin/http:" "$bin/pages/http:/galteza.com"
-ln -s "$root/stubs/programs/record" "$bin/http:/galteza.com"
-for p in cliptable databasefileexplorer logtableviewer sqltablezip superbulkcopy sqlstripes dcc loggerconsole; do
-  ln -s "$root/stubs/programs/record" "$bin/pages/http:/galteza.com/$p"
+for p in powershell mstsc Ssms.exe Profiler.exe http:/galteza.com $(printf '%s.exe ' $products) $(printf 'pages/http:/galteza.com/%s ' ${products,,}); do
+  ln -s "$root/stubs/programs/record" "$bin/$p"
 done
 export PATH="$bin:$bin/pages:$PATH" MONO_IOMAP=all
 reg="Microsoft.Win32.Registry.CurrentUser.CreateSubKey"

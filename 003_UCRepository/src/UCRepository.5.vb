@@ -318,8 +318,7 @@ Partial Public Class UCRepository
 
     ''' <summary>
     ''' Stepping is clamped, not wrapped. With 3 highlighted nodes the index stops at 2 going
-    ''' forward and at 0 going back. The index is kept between calls, so it points into whatever
-    ''' list HighlightedNodes returns now.
+    ''' forward and at 0 going back. A search starts the index again at its first result.
     ''' </summary>
     Private Sub _SearchResultsTagNext(Optional bMoveForward As Boolean = True)
         If TreeView1.HighlightedNodes IsNot Nothing Then

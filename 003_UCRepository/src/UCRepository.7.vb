@@ -518,6 +518,7 @@ Partial Public Class UCRepository
 
 	Private Sub TreeView1_NodeSelectedInSearch(TheNode As TreeNode) Handles TreeView1.NodeSelectedInSearch
 		SearchNodeGotFocus = True
+		_NodeNavigator = 0
 	End Sub
 #End Region
 

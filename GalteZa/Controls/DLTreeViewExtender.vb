@@ -12,7 +12,7 @@ Namespace Global.GalteZaUC.UserControls
         Private ReadOnly _original As New Dictionary(Of TreeNode, (BackColor As Color, ForeColor As Color, Text As String))
 
         Public Property HighlightColor As Color = Color.Yellow
-        ''' <summary>The nodes the last search highlighted.</summary>
+        ''' <summary>The nodes the last search highlighted; Nothing when it found none.</summary>
         Public Property HighlightedNodes As List(Of TreeNode)
         ''' <summary>Marks highlighted nodes with "/hl/" in their Tag; tag look-ups ignore the mark.</summary>
         Public Property HighlightUseTag As Boolean
@@ -109,7 +109,7 @@ Namespace Global.GalteZaUC.UserControls
                 If highlight Then HighlightNode(n)
                 If expandFound Then n.EnsureVisible()
             Next
-            If highlight Then HighlightedNodes = found
+            If highlight Then HighlightedNodes = If(found.Count > 0, found, Nothing)
             If selectFirst AndAlso found.Count > 0 Then
                 SelectedNode = found(0)
                 If focusTree Then Focus()

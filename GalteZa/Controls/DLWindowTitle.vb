@@ -403,12 +403,19 @@ Namespace Global.GalteZaUC.UserControls
                 Return _host
             End Get
             Set(value As TextBox)
-                If _host IsNot Nothing Then RemoveHandler _host.KeyDown, AddressOf Host_KeyDown
+                If _host IsNot Nothing Then
+                    RemoveHandler _host.KeyDown, AddressOf Host_KeyDown
+                    RemoveHandler _host.LostFocus, AddressOf Host_LostFocus
+                End If
                 _host = value
-                If _host IsNot Nothing Then AddHandler _host.KeyDown, AddressOf Host_KeyDown
+                If _host IsNot Nothing Then
+                    AddHandler _host.KeyDown, AddressOf Host_KeyDown
+                    AddHandler _host.LostFocus, AddressOf Host_LostFocus
+                End If
             End Set
         End Property
         Private _host As TextBox
+        Private _picking As Boolean
 
         Public Property IntellisenseBackColor As Color
             Get
@@ -431,6 +438,7 @@ Namespace Global.GalteZaUC.UserControls
 
         ''' <summary>Shows the values that contain text at location; hides the list when there are none.</summary>
         Public Sub Popup(text As String, location As Point)
+            If _picking Then Return
             Dim matches As String() = If(intellisenseValues, New List(Of String)).Where(Function(v) text <> "" AndAlso v.IndexOf(text, StringComparison.OrdinalIgnoreCase) >= 0).Take(Math.Max(1, showNoMoreThan)).ToArray()
             _list.Items.Clear()
             _list.Items.AddRange(matches)
@@ -443,7 +451,12 @@ Namespace Global.GalteZaUC.UserControls
             If _list.SelectedItem Is Nothing Then Return
             lastSelectedValue = _list.SelectedItem.ToString
             Visible = False
-            RaiseEvent intellisenseItemSelected(lastSelectedValue)
+            _picking = True
+            Try
+                RaiseEvent intellisenseItemSelected(lastSelectedValue)
+            Finally
+                _picking = False
+            End Try
         End Sub
 
         Private Sub Host_KeyDown(sender As Object, e As KeyEventArgs)
@@ -453,6 +466,15 @@ Namespace Global.GalteZaUC.UserControls
             ElseIf e.KeyCode = Keys.Escape OrElse e.KeyCode = Keys.Enter Then
                 Visible = False
             End If
+        End Sub
+
+        ''' <summary>Closes the list once the focus is in neither the text box nor the list.</summary>
+        Private Sub Host_LostFocus(sender As Object, e As EventArgs) Handles _list.LostFocus
+            If IsHandleCreated Then BeginInvoke(New MethodInvoker(AddressOf CloseUnlessFocused))
+        End Sub
+
+        Private Sub CloseUnlessFocused()
+            If Not (_list.Focused OrElse (_host IsNot Nothing AndAlso _host.Focused)) Then Visible = False
         End Sub
 
         Private Sub _list_MouseClick(sender As Object, e As MouseEventArgs) Handles _list.MouseClick

@@ -110,4 +110,38 @@ Public Class HostTests
         Assert.Equal({$"record -S 127.0.0.1,{_f.Port} -U sa -d master", $"record /connect:{{{guid}}}"}, File.ReadAllLines(log))
     End Sub
 
+    <Fact>
+    Public Sub Search_StepsOnlyThroughTheLastSearchsResults_AndAPickLeavesTheSuggestionsClosed()
+        For Each name As String In {"SearchA1", "SearchA2", "SearchB3"}
+            _f.Window.UcRepository1.RepositoryItems.ServerSave(name, New SQLLibConnectionSettings With {.Server_Address = name})
+        Next
+        _f.Window.UcRepository1.FillTree(True)
+        Dim box As TextBox = _f.Control(Of TextBox)(_f.Window.UcRepository1, "txtSuperSearch")
+        Dim nextButton As Ascend.Windows.Forms.DLAlphaButton = _f.Control(Of Ascend.Windows.Forms.DLAlphaButton)(_f.Window.UcRepository1, "btnSearchNavigateNext")
+        Dim search As Action(Of String) = Sub(text)
+                                              box.Text = text
+                                              GetType(Global.UCRepository.UCRepository).GetMethod("txtSuperSearch_KeyUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(_f.Window.UcRepository1, {box, New KeyEventArgs(Keys.Enter)})
+                                          End Sub
+        search("zzz")
+        Assert.Equal("0", _f.Control(Of Label)(_f.Window.UcRepository1, "lblNumSearchResults").Text)
+        nextButton.PerformClick(New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+        search("Search")
+        nextButton.PerformClick(New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+        nextButton.PerformClick(New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+        Assert.Equal("SearchB3", _f.Tree().SelectedNode.Name)
+        search("SearchA")
+        nextButton.PerformClick(New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+        Assert.Equal("SearchA2", _f.Tree().SelectedNode.Name)
+
+        box.Text = "SearchA"
+        Dim suggestions As DLIntellisenseBox = _f.Control(Of DLIntellisenseBox)(_f.Window.UcRepository1, "DlIntellisenseBox1")
+        Assert.True(suggestions.Visible)
+        Dim list As ListBox = suggestions.Controls.OfType(Of ListBox).Single()
+        list.SelectedIndex = 1
+        GetType(ListBox).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(list, {New KeyEventArgs(Keys.Enter)})
+        Assert.Equal("SearchA2", box.Text)
+        Assert.False(suggestions.Visible)
+        Assert.Equal("SearchA2", _f.Tree().SelectedNode.Name)
+    End Sub
+
 End Class

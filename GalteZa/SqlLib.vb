@@ -316,18 +316,18 @@ Public Class SqlLib
                      "FROM sys.databases WHERE name = DB_NAME()")
     End Function
 
-    ''' <summary>Files, space and rows of the current database; system tables count when includeSystemObjects is set.</summary>
+    ''' <summary>Files, space and rows of the current database, 0 where it has no tables; system tables count when includeSystemObjects is set.</summary>
     Public Function getCurrentDatabaseSizeDetailed(includeSystemObjects As Boolean) As DataTable
         Return Query(
             "SELECT (SELECT COUNT(*) FROM sys.database_files WHERE type = 0) AS data_files, " &
             "(SELECT SUM(CAST(size AS bigint)) * 8 FROM sys.database_files WHERE type = 0) AS total_files_size_kb, " &
             "(SELECT COUNT(*) FROM sys.database_files WHERE type = 1) AS log_files, " &
             "(SELECT SUM(CAST(size AS bigint)) * 8 FROM sys.database_files WHERE type = 1) AS total_log_files_size_kb, " &
-            "SUM(CASE WHEN ps.index_id < 2 THEN ps.used_page_count ELSE 0 END) * 8 AS data_size_kb, " &
-            "SUM(CASE WHEN ps.index_id >= 2 THEN ps.used_page_count ELSE 0 END) * 8 AS index_size_kb, " &
-            "SUM(ps.reserved_page_count) * 8 AS total_table_data_size_kb, " &
-            "(SELECT SUM(CAST(size AS bigint)) * 8 FROM sys.database_files WHERE type = 0) - SUM(ps.reserved_page_count) * 8 AS available_space_kb, " &
-            "SUM(CASE WHEN ps.index_id < 2 THEN ps.row_count ELSE 0 END) AS total_row_count, " &
+            "ISNULL(SUM(CASE WHEN ps.index_id < 2 THEN ps.used_page_count ELSE 0 END), 0) * 8 AS data_size_kb, " &
+            "ISNULL(SUM(CASE WHEN ps.index_id >= 2 THEN ps.used_page_count ELSE 0 END), 0) * 8 AS index_size_kb, " &
+            "ISNULL(SUM(ps.reserved_page_count), 0) * 8 AS total_table_data_size_kb, " &
+            "(SELECT SUM(CAST(size AS bigint)) * 8 FROM sys.database_files WHERE type = 0) - ISNULL(SUM(ps.reserved_page_count), 0) * 8 AS available_space_kb, " &
+            "ISNULL(SUM(CASE WHEN ps.index_id < 2 THEN ps.row_count ELSE 0 END), 0) AS total_row_count, " &
             "COUNT(DISTINCT ps.object_id) AS total_tables " &
             "FROM sys.dm_db_partition_stats ps JOIN sys.objects o ON o.object_id = ps.object_id " &
             "WHERE o.is_ms_shipped = 0 OR @p0 = 1", includeSystemObjects)

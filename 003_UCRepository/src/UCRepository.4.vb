@@ -25,7 +25,10 @@ Partial Public Class UCRepository
 #End Region
 
     Private Sub mnuMain_RefreshIntantGroups_Click(sender As Object, e As EventArgs) Handles mnuMain_RefreshIntantGroups.Click
-        _handleInstantGroups()
+        ' Dropping the tables makes the rebuilt tree check every server again.
+        DT_ServersByStatus = Nothing
+        DT_ServersByVersion = Nothing
+        FillTree()
     End Sub
 
     Private Sub ExpandToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExpandToolStripMenuItem.Click

@@ -395,6 +395,8 @@ Partial Public Class UCRepository
 						.Active = True
 					End With
 
+					Background1Complete = False
+					Background2Complete = False
 					BackgroundWorker1_OnlineStatus.RunWorkerAsync()
 
 					BackgroundWorker2_VersionStatus.RunWorkerAsync()

@@ -31,6 +31,8 @@ Namespace Global.GalteZaUC.UserControls
         Private _applying As Boolean
         Private _dialogType As DialogTypeEnum = DialogTypeEnum.DatabaseTable
         Private _showServerType As Boolean = True
+        ''' <summary>Each server type's own system database, in the order of the type list.</summary>
+        Private Shared ReadOnly SystemDatabases As String() = {"master", "mysql", "postgres"}
 
         Public Sub New()
             cboServerType.Items.AddRange({"SQL Server", "MySQL", "PostgreSQL"})
@@ -199,6 +201,8 @@ Namespace Global.GalteZaUC.UserControls
         Private Sub FieldChanged(sender As Object, e As EventArgs) Handles cboServerType.SelectedIndexChanged, cboServerName.TextChanged, txtPort.ValueChanged,
                 cboAuthentication.SelectedIndexChanged, txtUsername.TextChanged, txtPassword.TextChanged, cboDatabase.TextChanged
             If _applying Then Return
+            ' A new server type moves the database from the previous type's system database to its own.
+            If sender Is cboServerType AndAlso ConnectionSettings.Database = SystemDatabases(CInt(ConnectionSettings.Server_Type)) Then cboDatabase.Text = SystemDatabases(Math.Max(0, cboServerType.SelectedIndex))
             With ConnectionSettings
                 .Server_Type = CType(Math.Max(0, cboServerType.SelectedIndex), GalteZa.SQLLibConnectionSettings.Server_Type_Enum)
                 .Server_Address = cboServerName.Text

@@ -87,6 +87,71 @@ Public Class HostTests
         Assert.Equal("DLRepository", _f.Control(Of Label)(properties, "lblDatabaseName").Text)
         Assert.Equal("SIMPLE", _f.Control(Of Label)(properties, "lblRecoveryModel").Text)
         properties.FindForm().Dispose()
+
+        sql.ExecuteCommand("CREATE DATABASE Empty")
+        Dim boxes As Integer = 0
+        Using answer As New Timer With {.Interval = 200, .Enabled = True}
+            AddHandler answer.Tick, Sub()
+                                        Dim ok As Button = Application.OpenForms.Cast(Of Form).SelectMany(Function(f) f.Controls.OfType(Of Button)).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "OK")
+                                        If ok IsNot Nothing Then
+                                            boxes += 1
+                                            ok.PerformClick()
+                                        End If
+                                    End Sub
+            _f.Raise("UcRepository1_RepositoryRequestDatabaseInfo", sql, "Empty", _f.Window.UcRepository1.RepositoryItems)
+        End Using
+        properties = Application.OpenForms.Cast(Of Form).SelectMany(Function(f) f.Controls.OfType(Of DLDatabaseProperties)).Last()
+        Assert.Equal(0, boxes)
+        Assert.Equal("0", _f.Control(Of Label)(properties, "lblTotalTables").Text)
+        properties.FindForm().Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub AddServer_TheDatabaseFollowsTheServerTypeUntilTheUserChoosesOne()
+        _f.Raise("UcRepository1_RepositoryRequestAddEditServerWindow", True, Nothing, Nothing, _f.Window.UcRepository1.RepositoryItems)
+        Dim dialog As frmAddNewServerDialog = Application.OpenForms.OfType(Of frmAddNewServerDialog).Last()
+        Dim auth As DLSQLAuthDialog = dialog.UcRepositoryAddServer1.Controls.OfType(Of DLSQLAuthDialog).First()
+        Dim serverType As ComboBox = auth.Controls.OfType(Of ComboBox).First(Function(c) c.Items.Contains("MySQL"))
+        Assert.Equal("master", auth.ConnectionSettings.Database)
+        serverType.SelectedIndex = 1
+        Assert.Equal("mysql", auth.ConnectionSettings.Database)
+        serverType.SelectedIndex = 2
+        Assert.Equal("postgres", auth.ConnectionSettings.Database)
+        auth.cboDatabase.Text = "shop"
+        serverType.SelectedIndex = 0
+        Assert.Equal("shop", auth.ConnectionSettings.Database)
+        dialog.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub RefreshInstantGroups_ChecksEveryServerAgain_InOneInstantGroupingNode()
+        Dim reg As New DLRegistry With {.AppName = "MainRepository"}
+        Dim items As GalteZaRepository.Repository.DLRepositoryCollection = _f.Window.UcRepository1.RepositoryItems
+        Dim guid As Guid = items.serverLoad(Nothing, Nothing, "Local").serverGuid
+        Dim instantGroups As Func(Of List(Of TreeNode)) = Function() _f.Tree().Nodes.Cast(Of TreeNode).Where(Function(n) n.Text = "Instant Grouping").ToList()
+        Dim statusOfLocal As Func(Of String) = Function() instantGroups().LastOrDefault()?.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "By Status").Nodes.Cast(Of TreeNode).FirstOrDefault(Function(g) g.Nodes.ContainsKey("Local"))?.Name
+        Dim waitFor As Func(Of String, Boolean) = Function(status)
+                                                       For i As Integer = 1 To 300
+                                                           If statusOfLocal() = status Then Return True
+                                                           Application.DoEvents()
+                                                           Threading.Thread.Sleep(100)
+                                                       Next
+                                                       Return False
+                                                   End Function
+        Try
+            reg.SetValue("InstantGroups", "True")
+            _f.Window.UcRepository1.FillTree()
+            Assert.True(waitFor("Online"))
+            items.ServerSave("Local", _f.Settings(password:="wrong"), Nothing, guid)
+            GetType(Global.UCRepository.UCRepository).GetMethod("mnuMain_RefreshIntantGroups_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(_f.Window.UcRepository1, {Nothing, EventArgs.Empty})
+            Assert.True(waitFor("Login Failed"))
+            Assert.Single(instantGroups())
+            Assert.Equal("Login Failed", items.serverLoadDr(guid)("LastConnectionStatus"))
+        Finally
+            items.ServerSave("Local", _f.Settings(), Nothing, guid)
+            reg.SetValue("InstantGroups", "False")
+            _f.Window.UcRepository1.FillTree()
+        End Try
     End Sub
 
     <Fact>

@@ -168,6 +168,7 @@ namespace FenviRo
 						else
 						{
 							//Not Installed
+							button.Parent = this.flowLayoutPanelNotInstalled;
 							notInstalledIconCount++;
 						}
 					}
@@ -513,7 +514,6 @@ namespace FenviRo
 
 		private void frmMain_KeyUp(object sender, KeyEventArgs e)
 		{
-			HandleKeyStrokes(sender, e);
 		}
 
 		private void dlAlphaButtonSuperBulkCopy_ButtonClick(object sender, MouseEventArgs e)

@@ -194,8 +194,9 @@ Namespace Global.Ascend.Windows.Forms
             MyBase.OnMouseUp(e)
         End Sub
 
+        ''' <summary>Enter, Left and Right reach the key handlers (and a form's key preview) instead of moving the focus.</summary>
         Protected Overrides Function IsInputKey(keyData As Keys) As Boolean
-            Return keyData = Keys.Enter OrElse MyBase.IsInputKey(keyData)
+            Return keyData = Keys.Enter OrElse keyData = Keys.Left OrElse keyData = Keys.Right OrElse MyBase.IsInputKey(keyData)
         End Function
 
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
@@ -241,7 +242,8 @@ Namespace Global.Ascend.Windows.Forms
         End Function
 
         Protected Overrides Sub OnPaintBackground(e As PaintEventArgs)
-            If BackColor.A > 0 Then e.Graphics.Clear(BackColor)
+            ' A transparent button starts from its parent's colour, so a repaint leaves nothing of the last one.
+            e.Graphics.Clear(If(BackColor.A > 0 OrElse Parent Is Nothing, BackColor, Parent.BackColor))
             Dim high As Color = GradientHighColor, low As Color = GradientLowColor
             If _active Then high = ActiveGradientHighColor : low = ActiveGradientLowColor
             If _hover Then high = Lighter(HighlightGradientHighColor, HighColorLumiance) : low = Lighter(HighlightGradientLowColor, LowColorLuminance)

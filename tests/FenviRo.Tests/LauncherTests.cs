@@ -44,6 +44,10 @@ namespace FenviRo.Tests
             f.Dispose();
         }
 
+        [System.Runtime.InteropServices.DllImport("libX11")] static extern IntPtr XOpenDisplay(IntPtr name);
+        [System.Runtime.InteropServices.DllImport("libX11")] static extern int XSetInputFocus(IntPtr display, IntPtr window, int revertTo, IntPtr time);
+        [System.Runtime.InteropServices.DllImport("libX11")] static extern int XFlush(IntPtr display);
+
         static frmMain Start(params string[] args)
         {
             var f = new frmMain(args);
@@ -65,6 +69,31 @@ namespace FenviRo.Tests
             Assert.DoesNotContain("dlAlphaButtonClipTable", notInstalled);
             Assert.Contains("dlAlphaButtonLogTableViewer", notInstalled);
             Assert.StartsWith("Launcher v", Field<ToolStripMenuItem>(f, "ContextMenuLauncherVersion").Text);
+            Close(f);
+            Registry.CurrentUser.DeleteSubKeyTree(@"Software\Microsoft\Windows\CurrentVersion\App Paths\Ssms.exe");
+            f = Start();
+            Assert.Contains("dlAlphaButtonSSMS", Field<FlowLayoutPanel>(f, "flowLayoutPanelNotInstalled").Controls.Cast<Control>().Select(c => c.Name));
+            Close(f);
+        }
+
+        [Fact]
+        public void RightArrow_MovesTheFocusToTheNextTile()
+        {
+            var f = Start();
+            // The window takes the input focus as a user's click would give it; keys then go through the message loop.
+            var display = XOpenDisplay(IntPtr.Zero);
+            XSetInputFocus(display, f.Handle, 2, IntPtr.Zero);
+            XFlush(display);
+            Field<DLAlphaButton>(f, "dlAlphaButtonClipTable").Focus();
+            var focused = new System.Collections.Generic.List<string>();
+            var steps = new Timer { Interval = 200, Enabled = true };
+            steps.Tick += (s, e) =>
+            {
+                focused.Add(typeof(frmMain).GetFields(BindingFlags.NonPublic | BindingFlags.Instance).Select(x => x.GetValue(f)).OfType<DLAlphaButton>().FirstOrDefault(b => b.Focused)?.Name);
+                if (focused.Count == 1) SendKeys.Send("{RIGHT}"); else { steps.Stop(); Application.ExitThread(); }
+            };
+            Application.Run();
+            Assert.Equal(new[] { "dlAlphaButtonClipTable", "dlAlphaButtonSSMS" }, focused);
             Close(f);
         }
 

@@ -34,9 +34,12 @@ Public Class DLRegistry
         Try
             Using key As RegistryKey = OpenKey()
                 Select Case kind
-                    Case RegistryValueKind.DWord : key.SetValue(name, CInt(value), kind)
-                    Case RegistryValueKind.QWord : key.SetValue(name, CLng(value), kind)
-                    Case Else : key.SetValue(name, If(value Is Nothing, "", value.ToString), kind)
+                    Case RegistryValueKind.DWord
+                        key.SetValue(name, CInt(value), kind)
+                    Case RegistryValueKind.QWord
+                        key.SetValue(name, CLng(value), kind)
+                    Case Else
+                        key.SetValue(name, If(value Is Nothing, "", value.ToString), kind)
                 End Select
             End Using
         Catch ex As Exception

@@ -46,9 +46,12 @@ Public Class SQLLibMultiplier
             Function(server As SqlLib)
                 Dim status As String
                 Select Case server.ValidateConnectionStatusAsync()
-                    Case SqlLib.Connection_Status_Enum.Connected : status = "Online"
-                    Case SqlLib.Connection_Status_Enum.LoginFailed : status = "Login Failed"
-                    Case Else : status = "Offline"
+                    Case SqlLib.Connection_Status_Enum.Connected
+                        status = "Online"
+                    Case SqlLib.Connection_Status_Enum.LoginFailed
+                        status = "Login Failed"
+                    Case Else
+                        status = "Offline"
                 End Select
                 Return New Object() {server.Settings.Server_Address, server.Settings.Database, status}
             End Function)

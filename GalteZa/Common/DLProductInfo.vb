@@ -39,14 +39,22 @@ Namespace Common
 
         Public Shared Function ProductEnumToRegistryBranchName(product As ProductsEnum) As String
             Select Case product
-                Case ProductsEnum.ClipTable : Return "ClipTable"
-                Case ProductsEnum.DatabaseFileExplorer : Return "DatabaseFileExplorer"
-                Case ProductsEnum.LogTableViewer : Return "LogTableViewer"
-                Case ProductsEnum.SqlTableZip : Return "SqlTableZip"
-                Case ProductsEnum.SuperBulkCopy : Return "SuperBulkCopy"
-                Case ProductsEnum.SqlStripes : Return "SqlStripes"
-                Case ProductsEnum.DCC : Return "DCC"
-                Case Else : Return "LoggerConsole"
+                Case ProductsEnum.ClipTable
+                    Return "ClipTable"
+                Case ProductsEnum.DatabaseFileExplorer
+                    Return "DatabaseFileExplorer"
+                Case ProductsEnum.LogTableViewer
+                    Return "LogTableViewer"
+                Case ProductsEnum.SqlTableZip
+                    Return "SqlTableZip"
+                Case ProductsEnum.SuperBulkCopy
+                    Return "SuperBulkCopy"
+                Case ProductsEnum.SqlStripes
+                    Return "SqlStripes"
+                Case ProductsEnum.DCC
+                    Return "DCC"
+                Case Else
+                    Return "LoggerConsole"
             End Select
         End Function
 

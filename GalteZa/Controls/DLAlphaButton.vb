@@ -225,11 +225,18 @@ Namespace Global.Ascend.Windows.Forms
         ''' <summary>The image as shown while highlighted: brightened or tinted as the ImageMakeHighlight flags ask.</summary>
         Private Function HighlightImage(source As Image) As Image
             Dim r As Single = 1, g As Single = 1, b As Single = 1
-            If ImageMakeHighlightBright Then r = 1.3F : g = 1.3F : b = 1.3F
+            If ImageMakeHighlightBright Then
+                r = 1.3F
+                g = 1.3F
+                b = 1.3F
+            End If
             If ImageMakeHighlightRed Then r += 0.5F
             If ImageMakeHighlightGreen Then g += 0.5F
             If ImageMakeHighlightBlue Then b += 0.5F
-            If ImageMakeHighlightYellow Then r += 0.5F : g += 0.5F
+            If ImageMakeHighlightYellow Then
+                r += 0.5F
+                g += 0.5F
+            End If
             If r = 1 AndAlso g = 1 AndAlso b = 1 Then Return source
             Dim result As New Bitmap(source.Width, source.Height)
             Using gr As Graphics = Graphics.FromImage(result), attributes As New ImageAttributes
@@ -245,8 +252,14 @@ Namespace Global.Ascend.Windows.Forms
             ' A transparent button starts from its parent's colour, so a repaint leaves nothing of the last one.
             e.Graphics.Clear(If(BackColor.A > 0 OrElse Parent Is Nothing, BackColor, Parent.BackColor))
             Dim high As Color = GradientHighColor, low As Color = GradientLowColor
-            If _active Then high = ActiveGradientHighColor : low = ActiveGradientLowColor
-            If _hover Then high = Lighter(HighlightGradientHighColor, HighColorLumiance) : low = Lighter(HighlightGradientLowColor, LowColorLuminance)
+            If _active Then
+                high = ActiveGradientHighColor
+                low = ActiveGradientLowColor
+            End If
+            If _hover Then
+                high = Lighter(HighlightGradientHighColor, HighColorLumiance)
+                low = Lighter(HighlightGradientLowColor, LowColorLuminance)
+            End If
             Dim showBorder As Boolean = ButtonBorder IsNot Nothing AndAlso ButtonBorder.Top > 0 AndAlso (Not ShowBorderOnHighlight OrElse _hover)
             If _hover AndAlso HighlightBorder Then showBorder = True
             PaintGradient(e.Graphics, high, low, Alpha, If(showBorder, BorderColor?.Top, Nothing))

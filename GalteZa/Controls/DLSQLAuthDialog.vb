@@ -246,9 +246,12 @@ Namespace Global.GalteZaUC.UserControls
             Dim current As String = cboDatabase.Text
             Dim sql As String
             Select Case ConnectionSettings.Server_Type
-                Case GalteZa.SQLLibConnectionSettings.Server_Type_Enum.MySQL : sql = "SHOW DATABASES"
-                Case GalteZa.SQLLibConnectionSettings.Server_Type_Enum.PostGrest : sql = "SELECT datname FROM pg_database WHERE NOT datistemplate ORDER BY datname"
-                Case Else : sql = "SELECT name FROM sys.databases ORDER BY name"
+                Case GalteZa.SQLLibConnectionSettings.Server_Type_Enum.MySQL
+                    sql = "SHOW DATABASES"
+                Case GalteZa.SQLLibConnectionSettings.Server_Type_Enum.PostGrest
+                    sql = "SELECT datname FROM pg_database WHERE NOT datistemplate ORDER BY datname"
+                Case Else
+                    sql = "SELECT name FROM sys.databases ORDER BY name"
             End Select
             Try
                 cboDatabase.Items.Clear()

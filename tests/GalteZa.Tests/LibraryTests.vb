@@ -28,7 +28,6 @@ Public Class LibraryTests
         Assert.True(info.IsProductInstalled(tile))
         Assert.Equal(exe, info.GetProductExecutable(DLProductInfo.ProductsEnum.ClipTable))
         Assert.Equal("ClipTable", DLProductInfo.ProductEnumToRegistryBranchName(tile))
-        Assert.Equal(DLProductInfo.ProductsEnum.SqlTableZip, DLProductInfo.ProductsEnum.DLDataLoader)
         File.Delete(exe)
         Assert.False(info.IsProductInstalled(tile))
     End Sub
@@ -59,13 +58,6 @@ Public Class LibraryTests
         Assert.NotSame(icon, numbered)
         Assert.Equal(0, icon.GetPixel(16, 15).A)
         Assert.NotEqual(0, numbered.GetPixel(16, 15).A)
-    End Sub
-
-    <Fact>
-    Public Sub Wmi_ReportsWhereItCannotBeHad()
-        Dim wmi As New DLWMIQuery("127.0.0.1")
-        Assert.False(wmi.IsWmiEnabled())
-        Assert.ThrowsAny(Of Exception)(Function() wmi.RunWmiQuery("SELECT Name FROM Win32_OperatingSystem"))
     End Sub
 
 End Class

@@ -209,4 +209,66 @@ Public Class HostTests
         Assert.Equal("SearchA2", _f.Tree().SelectedNode.Name)
     End Sub
 
+    <Fact>
+    Public Sub CopyConnectionString_PutsTheSelectedServersOnTheClipboard()
+        SelectServer()
+        Dim items As List(Of ToolStripItem) = _f.Window.TreeContextMenu.Items.OfType(Of ToolStripMenuItem).SelectMany(Function(i) i.DropDownItems.Cast(Of ToolStripItem)).ToList()
+        items.OfType(Of ToolStripMenuItem).First(Function(i) i.Name = "CopyConnectionStringToClipboardToolStripMenuItem").PerformClick()
+        Assert.Contains($"127.0.0.1,{_f.Port}", Clipboard.GetText())
+    End Sub
+
+    <Fact>
+    Public Sub Zoom_ChangesTheTreeFontAndKeepsItInTheRegistry()
+        Dim size As Single = _f.Tree().Font.Size
+        Dim reg As New DLRegistry With {.AppName = "MainRepository"}
+        _f.Control(Of Ascend.Windows.Forms.DLAlphaButton)(_f.Window.UcRepository1, "btnZoomIn").PerformClick(New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+        Assert.Equal(size + 1, _f.Tree().Font.Size)
+        Assert.Equal(CInt(size + 1), CInt(reg.GetValue("TreeFontSize", 0)))
+        _f.Control(Of Ascend.Windows.Forms.DLAlphaButton)(_f.Window.UcRepository1, "btnZoomOut").PerformClick(New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+        Assert.Equal(size, _f.Tree().Font.Size)
+        Assert.Equal(CInt(size), CInt(reg.GetValue("TreeFontSize", 0)))
+    End Sub
+
+    <Fact>
+    Public Sub Select_ReportsTheServer_OrInMultipleSelectionTheCheckedServers_AndOKCloses()
+        Dim window As New frmRepositoryMain(New DLLogger With {.LogType = DLLogger.Log_To.None})
+        window.Show()
+        Dim tree As DLTreeViewExtender = _f.Control(Of DLTreeViewExtender)(window, "TreeView1")
+        Dim one As String = Nothing
+        Dim many As List(Of String) = Nothing
+        AddHandler window.RepositoryItemSelected, Sub(type, server, group) one = server.serverLogicalname
+        AddHandler window.RepositoryItemsSelected, Sub(type, servers) many = servers.Select(Function(x) x.serverLogicalname).ToList()
+        Dim local As TreeNode = tree.Nodes("<All>").Nodes("Local")
+        tree.SelectedNode = local
+        GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tree, {EventArgs.Empty})
+        Assert.Equal("Local", one)
+
+        window.MultipleSelection = True
+        local.Checked = True
+        GetType(TreeView).GetMethod("OnAfterCheck", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tree, {New TreeViewEventArgs(local, TreeViewAction.ByMouse)})
+        _f.Control(Of Ascend.Windows.Forms.DLAlphaButton)(window, "btnSelectOK").PerformClick(New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+        Assert.Equal({"Local"}, many)
+        Assert.True(window.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub ControlCalls_ForOtherHosts()
+        Dim control As Global.UCRepository.UCRepository = _f.Window.UcRepository1
+        _f.Tree().SelectedNode = _f.Tree().Nodes("<All>")
+        control.FocusOnServer("Local")
+        Assert.Equal("Local", _f.Tree().SelectedNode.Name)
+        Dim guid As Guid = control.RepositoryItems.serverLoad(Nothing, Nothing, "Local").serverGuid
+        Assert.Equal("Local", control.ServerLoadFromCommandLineArgs({$"/connect:{{{guid}}}"}).serverLogicalname)
+        Assert.Null(control.ServerLoadFromCommandLineArgs({$"/connect:{{{Guid.NewGuid()}}}"}))
+        control.selectedServers = New List(Of String) From {"Local"}
+        Dim servers As SQLLibMultiplier = control.getSelectedServersAsSQLLibMultiplierObject(True, 5)
+        Assert.Equal("Online", servers.ValidateConnectionStatus().Rows(0)(2))
+        control.selectedServers = Nothing
+        control.ExpandDatabaseObjects()
+        Assert.Contains("master", _f.Tree().SelectedNode.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+        control.RequestTermination()
+        control.FillTree()
+        Assert.NotNull(_f.Tree().Nodes("<All>").Nodes("Local"))
+    End Sub
+
 End Class

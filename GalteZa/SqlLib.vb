@@ -82,11 +82,14 @@ Public Class SqlLib
             ex.Message.Contains("password authentication failed")
     End Function
 
+    ''' <summary>Opens a connection outside the pool, so a server stopped since the last use is found.</summary>
     Public Function ValidateConnectionStatus() As Connection_Status_Enum
         Dim connectionString As String = Settings.ConnectionString
         Dim status As Connection_Status_Enum
         Try
-            Using c As DbConnection = OpenConnection()
+            Using c As DbConnection = CreateConnection()
+                c.ConnectionString &= ";Pooling=False"
+                c.Open()
             End Using
             status = Connection_Status_Enum.Connected
         Catch ex As Exception

@@ -25,6 +25,13 @@ Public Class SqlLibTests
         Dim closed As New SqlLib With {.Settings = New SQLLibConnectionSettings With {.Server_Address = "127.0.0.1", .Server_Port = 1, .ConnectionTimeout = 3}}
         Assert.Equal(SqlLib.Connection_Status_Enum.Failure, closed.ValidateConnectionStatus())
         Assert.StartsWith("Microsoft SQL Server", good.SQLServerVersionString)
+        Dim stopped As SqlLib
+        Using own As New StandIn
+            stopped = New SqlLib With {.Settings = own.Settings()}
+            Assert.Equal(SqlLib.Connection_Status_Enum.Connected, stopped.ValidateConnectionStatus())
+            Assert.Equal(1, CInt(stopped.ExecuteCommand_GetSingleResult("SELECT 1")))
+        End Using
+        Assert.Equal(SqlLib.Connection_Status_Enum.Failure, stopped.ValidateConnectionStatus())
     End Sub
 
     <Fact>

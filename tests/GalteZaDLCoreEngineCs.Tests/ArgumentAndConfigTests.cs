@@ -32,6 +32,7 @@ namespace GalteZaDLCoreEngineCs.Tests
             Assert.Equal("SELECT 1\n", c["first"]);
             Assert.Equal("SELECT 2", c["second"]);
             Assert.Throws<ArgumentException>(() => new ConfigHandler(TempFile("<#a#>1<#a#>2")));
+            Assert.Empty(new ConfigHandler(TempFile("")).ConfigDictionary);
         }
 
         [Fact]
@@ -51,6 +52,8 @@ namespace GalteZaDLCoreEngineCs.Tests
             var h = new DLArgumentHandler(new[] { "/verbose=true" });
             h.AddArgsFromXmlFile(TempFile("<config><Server>db2<Port>1433</Port></Server><Count>3</Count></config>"));
             Assert.Equal(new[] { "/verbose=true", "/server=db2", "/serverport=1433", "/count=3" }, h.ToList());
+            h.AddArgsFromXmlFile(TempFile("<config/>"));
+            Assert.Equal(4, h.ToList().Count);
         }
 
         [Fact]

@@ -38,6 +38,9 @@ namespace GalteZaDLCoreEngineCs.Tests
             t.Rows.Add("Al", false, null);
             var g = new DLDataPreviewGenerator { DataTableSampleSet = t };
             Assert.Equal("Name ^v,Active ^v\nBob,[x]\nAl,[]\n", g.CreateBalsamiqSampleDataSet());
+            // A table with no rows loses every column.
+            t.Rows.Clear();
+            Assert.Equal("\n", g.CreateBalsamiqSampleDataSet());
         }
 
         [Fact]
@@ -51,6 +54,9 @@ namespace GalteZaDLCoreEngineCs.Tests
             Assert.Equal("Server=db2;Connection Timeout=15;Database=master", s.ConnectionString);
             s.ConnectionTimeout = 5;
             Assert.Equal("Server=db2;Connection Timeout = 5;Database=master", s.ConnectionString);
+            s.ConnectionString = "Server=db;";
+            s.ConnectionStringValueSet("Database", "master");
+            Assert.Equal("Server=db;Database=master", s.ConnectionString);
         }
 
         [Fact]

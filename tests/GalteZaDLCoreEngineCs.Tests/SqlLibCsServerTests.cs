@@ -20,6 +20,16 @@ namespace GalteZaDLCoreEngineCs.Tests
         }
 
         [Fact]
+        public void ExecuteCommand_RunsTheCommandAndReportsFailures()
+        {
+            var sql = new SqlLibCs(_server.ConnectionString());
+            Assert.True(sql.ExecuteCommand("CREATE DATABASE CommandsDb"));
+            Assert.Single(sql.OpenDataTable("SELECT name FROM sys.databases WHERE name = 'CommandsDb'").Rows);
+            Assert.False(sql.ExecuteCommand("INSERT INTO Missing VALUES (1)"));
+            Assert.False(new SqlLibCs(_server.ConnectionString("not-the-password")).ExecuteCommand("SELECT 1"));
+        }
+
+        [Fact]
         public void OpenDataTable_ReadsRowsWithTheirTypes()
         {
             var t = new SqlLibCs(_server.ConnectionString()).OpenDataTable("SELECT name, database_id, create_date FROM sys.databases ORDER BY database_id");

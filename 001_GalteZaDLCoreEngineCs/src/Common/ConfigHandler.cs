@@ -22,7 +22,7 @@ namespace GalteZa.DLCoreEngineCs.Common
             // Entries take the form "<#key#>text", where each text runs up to the next "<#".
             var bf = File.ReadAllText(ConfigFile, Encoding.UTF8);
             var s = bf.IndexOf("<#", StringComparison.Ordinal);
-            var e = bf.IndexOf("#>", s, StringComparison.Ordinal);
+            var e = s >= 0 ? bf.IndexOf("#>", s, StringComparison.Ordinal) : -1;
 
             while (s >= 0 && e > s)
             {

@@ -69,7 +69,7 @@ namespace GalteZa.DLCoreEngineCs.Common
 
         private string[] ReadNesetedXmlConfigFile(string configFile)
         {
-            string[] argsOut = null;
+            string[] argsOut = new string[0];
 
             var parentElementName = "";
 
@@ -142,8 +142,7 @@ namespace GalteZa.DLCoreEngineCs.Common
         {
             var argsFromFile = ReadNesetedXmlConfigFile(xmlFile);
             var argsLen = Args.Length;
-            // Throws if the file yields no text nodes, because the reader then returns null
-            // instead of an empty array.
+            // A file with no text nodes yields an empty array and adds nothing.
             Array.Resize(ref Args, Args.Length + argsFromFile.Length);
             argsFromFile.CopyTo(Args, argsLen);
         }

@@ -34,7 +34,8 @@ namespace GalteZa.DLCoreEngineCs.Data
                 foreach (System.Data.DataColumn column in DataTableSampleSet.Columns)
                     ret = ret + column.ColumnName + " ^v,";
                 // Drops the trailing comma, e.g. "Name ^v,Age ^v," becomes "Name ^v,Age ^v".
-                ret = ret.Remove(ret.Length - 1);
+                if (DataTableSampleSet.Columns.Count > 0)
+                    ret = ret.Remove(ret.Length - 1);
                 ret = ret + "\n";
                 foreach (DataRow drow in DataTableSampleSet.Rows)
                 {
@@ -54,7 +55,8 @@ namespace GalteZa.DLCoreEngineCs.Data
 
                         ret = ret + val + ",";
                     }
-                    ret = ret.Remove(ret.Length - 1);
+                    if (DataTableSampleSet.Columns.Count > 0)
+                        ret = ret.Remove(ret.Length - 1);
                     ret = ret + "\n";
                 }
             }

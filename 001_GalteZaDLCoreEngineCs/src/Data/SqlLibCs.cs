@@ -90,11 +90,12 @@ namespace GalteZa.DLCoreEngineCs.Data
 
             try
             {
-                // The command is disposed here, so callers must not reuse it after passing it in.
+                // The command and its connection are disposed here, so callers must not reuse the
+                // command after passing it in.
                 using (command)
+                using (command.Connection = OpenConnection())
                 {
-                    command.Connection = OpenConnection();
-                    command.ExecuteScalarAsync(); // No return value
+                    command.ExecuteScalar(); // No return value
                 }
             }
             catch (SqlException ex)
@@ -123,29 +124,31 @@ namespace GalteZa.DLCoreEngineCs.Data
         /// <returns></returns>
         public SqlConnection OpenConnection()
         {
-            // Blocking on Result means failures arrive wrapped in an AggregateException.
-            return _openConnectionAsync().Result;
+            // GetResult rethrows a failure as it is, not wrapped in an AggregateException.
+            return _openConnectionAsync().GetAwaiter().GetResult();
         }
 
         public SqlDataReader OpenDataReader(string SqlCommandText)
         {
             SqlConnection conn = OpenConnection();
             SqlCommand cmd = new SqlCommand(SqlCommandText, conn);
-            // The connection stays open after return, and the caller of the reader is left with
-            // it.
-            return cmd.ExecuteReaderAsync().Result;
+            // Closing the reader closes its connection.
+            return cmd.ExecuteReaderAsync(CommandBehavior.CloseConnection).Result;
         }
 
         public System.Data.DataTable OpenDataTable(string SqlCommandText)
         {
             SqlConnection conn = OpenConnection();
-
-            var ret = _openDataTableAsync(SqlCommandText, conn).Result;
-
-            // Fill does not close a connection it found open, so it is closed here once the table
-            // is filled.
-            conn.Close();
-            return ret;
+            try
+            {
+                return _openDataTableAsync(SqlCommandText, conn).Result;
+            }
+            finally
+            {
+                // Fill does not close a connection it found open, so it is closed here once the
+                // table is filled or the query failed.
+                conn.Close();
+            }
         }
 
         public System.Data.DataTable GetServerMemoryLimits()
@@ -207,9 +210,9 @@ namespace GalteZa.DLCoreEngineCs.Data
 
                 bool pair_replaced = false;
                 string cstring = "";
-                // The string is rebuilt pair by pair, and every pair whose key matches gets the
-                // new value.
-                foreach (string[] Pair in ConnectionString.Split(';').Select(s => s.Split('=')))
+                // The string is rebuilt pair by pair, leaving out empty segments, and every pair
+                // whose key matches gets the new value.
+                foreach (string[] Pair in ConnectionString.Split(new[] { ';' }, StringSplitOptions.RemoveEmptyEntries).Select(s => s.Split('=')))
                 {
                     if (Pair[0] == key)
                     {
@@ -357,6 +360,7 @@ namespace GalteZa.DLCoreEngineCs.Data
                         {
                             throw new Exception("Internal Timeout Enforcement", ex);
                         }
+                        throw;
                     }
                 }
                 else

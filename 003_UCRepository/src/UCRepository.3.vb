@@ -380,8 +380,7 @@ Partial Public Class UCRepository
         Get
             Dim eServer As String = Nothing
 
-            ' The key is matched case-sensitively, so only image keys containing "Server" with
-            ' this capitalisation are found.
+            ' The key is matched in any case, as findFirstKnownImageType matches it.
             eServer = GetSelectedItemByImageKeyRecursive(TreeView1.SelectedNode, "Server")
             Return eServer
 
@@ -389,7 +388,7 @@ Partial Public Class UCRepository
     End Property
     ''' <summary>
     ''' Walks from eNode up through its parents and returns the Text of the first node whose
-    ''' ImageKey contains DesiredImageKey. The test is a case-sensitive substring match. Returns ""
+    ''' ImageKey contains DesiredImageKey. The test is a substring match in any case. Returns ""
     ''' when eNode is Nothing or no node on the path matches. For example, with a node under a table
     ''' node "Orders" selected, the key "table" gives "Orders".
     ''' </summary>
@@ -398,7 +397,7 @@ Partial Public Class UCRepository
         ' The body returns on every path, so this loop runs at most once. The parent chain is
         ' climbed by recursion, not by looping.
         Do While eNode IsNot Nothing And ReturnText = ""
-            If eNode.ImageKey.Contains(DesiredImageKey) Then
+            If eNode.ImageKey.IndexOf(DesiredImageKey, StringComparison.OrdinalIgnoreCase) >= 0 Then
                 ReturnText = eNode.Text
                 Return ReturnText
             End If
@@ -509,7 +508,7 @@ Partial Public Class UCRepository
     End Property
     Public ReadOnly Property selectedGroup() As String
         Get
-            ' Same case-sensitive substring rule: the image key must contain "Group" exactly.
+            ' Same substring rule: the image key must contain "Group" in any case.
             Dim eGroup As String = GetSelectedItemByImageKeyRecursive(TreeView1.SelectedNode, "Group")
 
             Return eGroup

@@ -37,13 +37,13 @@ Partial Public Class UCRepository
 
     ''' <summary>
     ''' Each pass walks the pool in order, pumping messages and sleeping 20 ms for every busy worker
-    ''' until it reaches an idle one. The outer loop makes maxLoops + 1 passes because 0 To maxLoops
-    ''' includes both ends.
+    ''' and returning as soon as it reaches an idle one. The outer loop makes at most maxLoops + 1
+    ''' passes because 0 To maxLoops includes both ends.
     ''' </summary>
     Private Sub WaitForWorkerToFinish(workerPool As Global.System.ComponentModel.BackgroundWorker(), Optional maxLoops As Long = 1000000)
         For i As Long = 0 To maxLoops
             For Each oWorker In workerPool
-                If oWorker IsNot Nothing AndAlso oWorker.IsBusy = False Then Exit For
+                If oWorker IsNot Nothing AndAlso oWorker.IsBusy = False Then Exit Sub
                 Application.DoEvents()
                 Threading.Thread.Sleep(20)
             Next
@@ -63,10 +63,20 @@ Partial Public Class UCRepository
 
         For i = 0 To FillDatabaseObjects.Count - 1
             Try
-                Dim fillItem As FillDatabaseObjectsStruct = FillDatabaseObjects(i)
-                ' RunStatus 0 means pending, 1 means filled and 2 means failed. Only pending items
-                ' are filled, so a failed item is never retried here.
-                If fillItem.RunStatus = 0 Then
+                Dim fillItem As FillDatabaseObjectsStruct
+                Dim taken As Boolean = False
+                ' RunStatus 0 means pending, 1 means filled, 2 means failed and 3 means taken by a
+                ' worker. Only pending items are filled, so a failed item is never retried here. A
+                ' worker takes an item under the list's lock, so that no two workers fill it.
+                SyncLock FillDatabaseObjects
+                    fillItem = FillDatabaseObjects(i)
+                    If fillItem.RunStatus = 0 Then
+                        fillItem.RunStatus = 3
+                        FillDatabaseObjects(i) = fillItem
+                        taken = True
+                    End If
+                End SyncLock
+                If taken Then
                     With fillItem.sqlObjects
                         .TreeFillStyle = DatabaseObjectsTreeFillStyle
                         .AllDatabases = True
@@ -77,8 +87,11 @@ Partial Public Class UCRepository
                             fillItem.RunStatus = 2
                         End If
                     End With
-                    ' The copy is written back by index so the new RunStatus is kept in the list.
-                    FillDatabaseObjects(i) = fillItem
+                    ' The copy is written back where the item stands now (the completion handler may
+                    ' have removed items before it), so the new RunStatus is kept in the list.
+                    SyncLock FillDatabaseObjects
+                        FillDatabaseObjects(FillDatabaseObjects.FindIndex(Function(x) x.sqlObjects Is fillItem.sqlObjects)) = fillItem
+                    End SyncLock
                 End If
             Catch ex As Exception
                 ReportError(ex, NameOf(bgGetDatabaseObjects_DoWork), DLLogger.LogSeverity_Enum.DebugWarning)
@@ -88,24 +101,27 @@ Partial Public Class UCRepository
 
     Private Sub bgGetDatabaseObjects_RunWorkerCompleted(
                   sender As Object,
-                  e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgGetDatabaseObjects.RunWorkerCompleted, bgGetDatabaseObjects2.RunWorkerCompleted
+                  e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgGetDatabaseObjects.RunWorkerCompleted, bgGetDatabaseObjects2.RunWorkerCompleted, bgGetDatabaseObjects3.RunWorkerCompleted, bgGetDatabaseObjects4.RunWorkerCompleted, bgGetDatabaseObjects5.RunWorkerCompleted
 
         ' The For bound is worked out once, before the list shrinks. That is why the index is
-        ' checked against the current Count below.
-        For iCount = 0 To FillDatabaseObjects.Count - 1
-            If iCount < FillDatabaseObjects.Count Then
-                With FillDatabaseObjects(iCount)
-                    If .RunStatus = 1 Then
-                        .sqlObjects.PopulateTreeView(TreeView1, .DesiredTreeNode, False)
-                        ' Only filled items are removed. Items with RunStatus 2 stay in the list.
-                        FillDatabaseObjects.Remove(FillDatabaseObjects(iCount))
-                        ' Stepping back one keeps the item that moved into this slot after Remove
-                        ' from being skipped.
-                        iCount -= 1
-                    End If
-                End With
-            End If
-        Next
+        ' checked against the current Count below. The workers take and write back items under
+        ' the same lock.
+        SyncLock FillDatabaseObjects
+            For iCount = 0 To FillDatabaseObjects.Count - 1
+                If iCount < FillDatabaseObjects.Count Then
+                    With FillDatabaseObjects(iCount)
+                        If .RunStatus = 1 Then
+                            .sqlObjects.PopulateTreeView(TreeView1, .DesiredTreeNode, False)
+                            ' Only filled items are removed. Items with RunStatus 2 stay in the list.
+                            FillDatabaseObjects.Remove(FillDatabaseObjects(iCount))
+                            ' Stepping back one keeps the item that moved into this slot after Remove
+                            ' from being skipped.
+                            iCount -= 1
+                        End If
+                    End With
+                End If
+            Next
+        End SyncLock
 
     End Sub
 
@@ -204,7 +220,7 @@ Partial Public Class UCRepository
                 ElseIf eNode.ImageKey.Contains("Group") Then
                     _markAllServersUnderGroup(eNode)
                     If AutoExpandAfterGroupCheck = True Then
-                        If eNode.Checked = True Then eNode.FirstNode.EnsureVisible()
+                        If eNode.Checked = True Then eNode.FirstNode?.EnsureVisible()
                     End If
                 End If
             End If

@@ -247,8 +247,8 @@ Partial Public Class UCRepository
                 _confirmDeleteServer()
             End If
 
-            If e.KeyValue = ">" Then _SearchResultsTagNext(True)
-            If e.KeyCode = "<" Then _SearchResultsTagNext(False)
+            If e.KeyCode = Keys.OemPeriod And e.Shift Then _SearchResultsTagNext(True)
+            If e.KeyCode = Keys.Oemcomma And e.Shift Then _SearchResultsTagNext(False)
         Catch ex As Exception
             ReportError(ex, "", LogSeverity_Enum.Error, False, Nothing)
         End Try
@@ -788,10 +788,10 @@ Partial Public Class UCRepository
         Try
             If EnableInstantGroups Then
                 mAllServerVersions = New SQLLibMultiplier(PW.myLogger)
-                mAllServerVersions.MaximumThreads = 15
                 ' True with 5 targets each engine's own system database with a 5 second connection
                 ' timeout, so unreachable servers fail quickly.
                 mAllServerVersions = getRepositoryAsSQLLibMultiplierObject(True, 5) 'This is faster than querying each repository item
+                mAllServerVersions.MaximumThreads = 15
 
                 'Get Version
                 Dim VersionDT As DataTable = mAllServerVersions.getSQLServerVersion(True)
@@ -808,10 +808,10 @@ Partial Public Class UCRepository
         Try
             If EnableInstantGroups Then
                 mAllServerStatus = New SQLLibMultiplier(PW.myLogger)
-                mAllServerStatus.MaximumThreads = 15
                 ' Same arguments as the version scan: system database and a 5 second connection
                 ' timeout.
                 mAllServerStatus = getRepositoryAsSQLLibMultiplierObject(True, 5) 'This is faster than querying each repository item
+                mAllServerStatus.MaximumThreads = 15
 
                 Dim _DT As DataTable = mAllServerStatus.ValidateConnectionStatus()
 

@@ -296,8 +296,9 @@ Partial Public Class UCRepository
 
 					If UseDynamicFonts Then
 						' Row height follows the largest group font. For example, 16 × 1.6 =
-						' 25.6, which is converted to the Integer ItemHeight.
-						.ItemHeight = maxFontSizeApplied * 1.6
+						' 25.6, which is converted to the Integer ItemHeight. With no group the
+						' height is that of the fixed font.
+						.ItemHeight = If(maxFontSizeApplied > 0, maxFontSizeApplied * 1.6, .Font.Size * 2)
 					Else
 						.ItemHeight = .Font.Size * 2
 					End If
@@ -359,6 +360,15 @@ Partial Public Class UCRepository
 
 		Catch ex As Exception
 			ReportError(ex, "Repository.FillTree")
+			' The tree shows what was filled, and the loading circle and wait cursor stop.
+			With gLoading
+				.Visible = False
+				.Active = False
+			End With
+			Me.Cursor = Cursors.Default
+			pSearchPanel.Visible = True
+			TreeView1.ResumeLayout()
+			TreeView1.Visible = True
 
 		End Try
 

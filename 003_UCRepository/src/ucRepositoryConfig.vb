@@ -30,7 +30,7 @@ Public Class UCRepositoryConfig
             ' PW is only created here. With the parameterless constructor, ReportError drops every
             ' error.
             PW = New GalteZa.Common.DLProjectWrapper(MyLogger)
-            _InitReg()
+            _InitReg(MyLogger)
         Catch ex As Exception
             ReportError(ex)
         End Try
@@ -102,8 +102,8 @@ Public Class UCRepositoryConfig
                 Reg.SetValue("Authentication_Type", .Authentication_Type, Microsoft.Win32.RegistryValueKind.String)
                 Reg.SetValue("Username", .Username, Microsoft.Win32.RegistryValueKind.String)
                 Reg.SetValue("Password", .Password, Microsoft.Win32.RegistryValueKind.String)
-                ' Always written as DLRepository, whatever name auto-detect found.
-                Reg.SetValue("Database", "DLRepository", Microsoft.Win32.RegistryValueKind.String)
+                ' The repository database that auto-detect finds on the server, whatever its name.
+                Reg.SetValue("Database", autoDetectRepositoryDatabase(), Microsoft.Win32.RegistryValueKind.String)
                 ' Stored as the text True or False, matching the "True" default that
                 ' loadSettingsFromReg reads.
                 Reg.SetValue("InstantGroups", Me.chkInstantGroups.Checked, Microsoft.Win32.RegistryValueKind.String)
@@ -203,9 +203,9 @@ Public Class UCRepositoryConfig
     End Sub
 
     Private Function createRepository() As Boolean
-        Dim bResult As Boolean = True
+        Dim bResult As Boolean = False
 
-        ' Answering No leaves bResult True, so the caller still goes on to save.
+        ' Answering No leaves bResult False, so the caller does not save.
         If MsgBox("Create repository on selected server?" & vbCrLf & "Database named [DLRepository] will be created", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
 
             Try
@@ -224,6 +224,7 @@ Public Class UCRepositoryConfig
 
             Catch ex As Exception
                 ReportError(ex)
+                Cursor = Cursors.Default
                 bResult = False
             End Try
 

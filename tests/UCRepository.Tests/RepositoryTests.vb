@@ -43,6 +43,12 @@ Public Class RepositoryTests
         c.Connection.ExecuteCommand("UPDATE repositoryVersion SET [Version] = 0.5")
         Assert.True(c.Load())
         Assert.Equal(1.0, CDbl(c.Connection.ExecuteCommand_GetSingleResult("SELECT [Version] FROM repositoryVersion")))
+        ' Also without a logger.
+        c.Connection.ExecuteCommand("UPDATE repositoryVersion SET [Version] = 0.5")
+        Dim bare As New DLRepositoryCollection With {.ConnectionSettings = _f.Settings(database:="DLRepository")}
+        bare.Connection.ValidateConnectionStatus()
+        Assert.True(bare.Load())
+        Assert.Equal(1.0, CDbl(c.Connection.ExecuteCommand_GetSingleResult("SELECT [Version] FROM repositoryVersion")))
     End Sub
 
     <Fact>
@@ -64,6 +70,14 @@ Public Class RepositoryTests
         Assert.True(c.serverDelete("Sales2"))
         Assert.Null(c.serverLoad(s.serverGuid).serverAddress)
         Assert.False(c.serverDelete("Sales2"))
+        Dim integrated As SQLLibConnectionSettings = Target("10.1.1.3")
+        integrated.Authentication_Type = SQLLibConnectionSettings.Authentication_Type_Enum.Integrated_Security
+        integrated.Username = Nothing
+        integrated.Password = Nothing
+        Assert.True(c.ServerSave("Integrated", integrated))
+        Dim loaded As SQLLibConnectionSettings = c.serverLoadSQLLibConnectionSettings(Nothing, Nothing, "Integrated")
+        Assert.Equal("shop", loaded.Database)
+        Assert.Equal(SQLLibConnectionSettings.Server_Protocol_Enum.TCPIP, loaded.Server_Protocol)
     End Sub
 
     <Fact>
@@ -86,6 +100,11 @@ Public Class RepositoryTests
         Assert.False(c.groupDelete(Nothing, Guid.NewGuid()))
         Assert.True(c.Load())
         Assert.NotNull(c.FindEntryByName(DLRepositoryCollection.RepositoryType_Enum.Groups, "Web"))
+        Assert.Equal("10.2.2.2", c.FindEntryByName(DLRepositoryCollection.RepositoryType_Enum.Servers, "Stock")("ServerAddress"))
+        ' A save or delete that fails is reported as failed.
+        Dim lost As New DLRepositoryCollection(_f.Logger) With {.ConnectionSettings = _f.Settings(password:="wrong", database:="DLRepository")}
+        Assert.False(lost.groupSave("Lost"))
+        Assert.False(lost.groupDelete("Web"))
         Assert.Equal(c.ServersInGroup("<All>").Rows.Count, c.Count(DLRepositoryCollection.RepositoryType_Enum.Servers))
     End Sub
 

@@ -194,6 +194,8 @@ Public Class HostTests
         nextButton.PerformClick(New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
         nextButton.PerformClick(New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
         Assert.Equal("SearchB3", _f.Tree().SelectedNode.Name)
+        GetType(Global.UCRepository.UCRepository).GetMethod("UCRepository_KeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(_f.Window.UcRepository1, {Nothing, New KeyEventArgs(Keys.Oemcomma Or Keys.Shift)})
+        Assert.Equal("SearchA2", _f.Tree().SelectedNode.Name)
         search("SearchA")
         nextButton.PerformClick(New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
         Assert.Equal("SearchA2", _f.Tree().SelectedNode.Name)
@@ -207,6 +209,41 @@ Public Class HostTests
         Assert.Equal("SearchA2", box.Text)
         Assert.False(suggestions.Visible)
         Assert.Equal("SearchA2", _f.Tree().SelectedNode.Name)
+    End Sub
+
+    <Fact>
+    Public Sub DynamicFonts_WithNoGroup_StillShowTheTree()
+        _f.Window.UcRepository1.UseDynamicFonts = True
+        Try
+            _f.Window.UcRepository1.FillTree()
+            Assert.True(_f.Tree().Visible)
+            Assert.Equal(CInt(_f.Tree().Font.Size * 2), _f.Tree().ItemHeight)
+        Finally
+            _f.Window.UcRepository1.UseDynamicFonts = False
+            _f.Window.UcRepository1.FillTree()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Configuration_SavesTheRepositoryDatabaseItFinds()
+        Dim reg As New DLRegistry With {.AppName = "MainRepository"}
+        Using other As New StandIn()
+            Dim sql As New SqlLib With {.Settings = other.Settings()}
+            sql.ExecuteCommand("CREATE DATABASE Catalogue")
+            sql.Settings = other.Settings(database:="Catalogue")
+            sql.ExecuteCommand("CREATE TABLE repositoryVersion ([Version] float)")
+            Dim config As New UCRepositoryConfig(New DLLogger With {.LogType = DLLogger.Log_To.None})
+            _f.Control(Of DLSQLAuthDialog)(config, "DlsqlAuthDialog1").ConnectionSettings = New SQLLibConnectionSettings With {.Server_Address = "127.0.0.1," & other.Port, .Username = "sa", .Password = StandIn.Password}
+            Try
+                GetType(UCRepositoryConfig).GetMethod("_SaveButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(config, Nothing)
+                Assert.Equal("127.0.0.1," & other.Port, reg.GetValue("Server_Address", ""))
+                Assert.Equal("Catalogue", reg.GetValue("Database", ""))
+            Finally
+                reg.SetValue("Server_Address", "127.0.0.1," & _f.Port)
+                reg.SetValue("Database", "DLRepository")
+                reg.SetValue("InstantGroups", "False")
+            End Try
+        End Using
     End Sub
 
     <Fact>

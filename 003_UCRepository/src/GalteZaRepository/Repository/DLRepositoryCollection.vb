@@ -521,7 +521,7 @@ Namespace GalteZaRepository.Repository
                         _returnServer.serverGuid = .Item("serverGuid")
                         _returnServer.serverAddress = .Item("serverAddress")
                         _returnServer.serverLogicalname = .Item("serverLogicalname")
-                        _returnServer.serverComments = .Item("serverComments")
+                        _returnServer.serverComments = _MyConnection.IsNullDb(.Item("serverComments"), "")
 
                         ' The text is parsed as either the enum name or its number. A value
                         ' matching neither throws and is caught below.
@@ -529,7 +529,7 @@ Namespace GalteZaRepository.Repository
                         _returnServer.username = _MyConnection.IsNullDb(.Item("serverUsername"), "")
                         _returnServer.password = _MyConnection.IsNullDb(.Item("serverPassword"), "")
 
-                        If .Item("DefaultDatabase") IsNot Nothing Then
+                        If Not IsDBNull(.Item("DefaultDatabase")) Then
                             _returnServer.defaultDatabase = .Item("DefaultDatabase")
                         End If
 
@@ -539,7 +539,7 @@ Namespace GalteZaRepository.Repository
                             _returnServer.serverType = GalteZa.SQLLibConnectionSettings.Server_Type_Enum.SQLServer
                         End If
 
-                        If .Item("Port") IsNot Nothing Then
+                        If Not IsDBNull(.Item("Port")) Then
                             _returnServer.ServerPort = .Item("Port")
                         End If
 
@@ -592,8 +592,8 @@ Namespace GalteZaRepository.Repository
                         _returnServer.Server_Address = .Item("serverAddress")
 
                         _returnServer.Authentication_Type = DirectCast([Enum].Parse(GetType(GalteZa.SQLLibConnectionSettings.Authentication_Type_Enum), CStr(.Item("AuthenticationTypeValue"))), GalteZa.SQLLibConnectionSettings.Authentication_Type_Enum)
-                        _returnServer.Username = .Item("serverUsername")
-                        _returnServer.Password = .Item("serverPassword")
+                        _returnServer.Username = _MyConnection.IsNullDb(.Item("serverUsername"), "")
+                        _returnServer.Password = _MyConnection.IsNullDb(.Item("serverPassword"), "")
 
                         If .Item("DefaultDatabase") IsNot Nothing Then
                             _returnServer.Database = .Item("DefaultDatabase")
@@ -765,6 +765,7 @@ Namespace GalteZaRepository.Repository
 
                 Catch ex As Exception
                     ReportError(ex)
+                    _returnValue = False
                 End Try
             Else
                 _returnValue = False
@@ -864,6 +865,7 @@ Namespace GalteZaRepository.Repository
 
                 Catch ex As Exception
                     ReportError(ex)
+                    returnValue = False
                 End Try
 
             Else
@@ -875,16 +877,16 @@ Namespace GalteZaRepository.Repository
         End Function
 
         ''' <summary>
-        ''' Rows.Find matches against the primary keys set in Load: GroupName for groups, and
-        ''' ServerAddress plus ServerLogicalName for servers. Any exception, including tables not
-        ''' yet loaded, returns Nothing.
+        ''' Rows.Find matches against the primary key set in Load: GroupName for groups. Servers,
+        ''' whose key is ServerAddress plus ServerLogicalName, are found by ServerLogicalName. Any
+        ''' exception, including tables not yet loaded, returns Nothing.
         ''' </summary>
         Public Function FindEntryByName(ObjectType As RepositoryType_Enum, ObjectName As String) As DataRow
             Dim returnRow As DataRow = Nothing
 
             Try
                 If ObjectType = RepositoryType_Enum.Servers Then
-                    returnRow = _RepositoryDataset.Tables("Servers").Rows.Find(ObjectName)
+                    returnRow = _RepositoryDataset.Tables("Servers").Rows.Cast(Of DataRow).FirstOrDefault(Function(r) r("ServerLogicalName").ToString = ObjectName)
                 ElseIf ObjectType = RepositoryType_Enum.Groups Then
                     returnRow = _RepositoryDataset.Tables("Groups").Rows.Find(ObjectName)
                 End If
@@ -937,14 +939,14 @@ Namespace GalteZaRepository.Repository
                 Dim CurrentVersion As Single = .ExecuteCommand_GetSingleResult("SELECT [Version] FROM repositoryVersion")
                 If CurrentVersion < My.Settings.LatestRepositoryVersion Then
                     If CurrentVersion > 0 Then
-                        MyLogger.WriteToLog("Deploying updated repository. Found version: " & CurrentVersion & ", New version: " & My.Settings.LatestRepositoryVersion)
+                        MyLogger?.WriteToLog("Deploying updated repository. Found version: " & CurrentVersion & ", New version: " & My.Settings.LatestRepositoryVersion)
                         ' Deploys on the same connection object, which leaves its Database set to
                         ' DLRepository afterwards.
                         DeployRepositoryDatabase(_MyConnection)
-                        MyLogger.WriteToLog("Deploying updated repository completed.")
+                        MyLogger?.WriteToLog("Deploying updated repository completed.")
                     Else
 
-                        MyLogger.WriteDebug("Repository version could not be read - deploy aborted.", "validateRepositoryVersion", DLLogger.LogSeverity_Enum.Information)
+                        MyLogger?.WriteDebug("Repository version could not be read - deploy aborted.", "validateRepositoryVersion", DLLogger.LogSeverity_Enum.Information)
                     End If
                 End If
             End With
@@ -1002,6 +1004,7 @@ Namespace GalteZaRepository.Repository
                             ' A DataSet cannot hold two tables with the same name, so the old
                             ' Servers and Groups tables must be removed before the new ones are
                             ' added.
+                            TablesAlreadyExist = True
                             _RepositoryDataset.Tables.Clear()
                         End If
 

@@ -69,10 +69,11 @@ Public Class DLContactLinks
     ''' </summary>
     Private Shared Sub Exec(ByVal what As String)
         Try
-            Dim proc As New Process
-            proc.StartInfo.FileName = what
-            proc.StartInfo.WindowStyle = ProcessWindowStyle.Normal
-            proc.Start()
+            Using proc As New Process
+                proc.StartInfo.FileName = what
+                proc.StartInfo.WindowStyle = ProcessWindowStyle.Normal
+                proc.Start()
+            End Using
         Catch ex As Exception
             Console.WriteLine("Exec failed: " & ex.Message)
         End Try

@@ -50,9 +50,8 @@ Public Class DLDatabaseProperties
                             lblId.Text = .Item("database_id")
                             lblRecoveryModel.Text = .Item("RecoveryModel")
                             lblDefaultCollation.Text = .Item("Collation")
-                            ' The colour is chosen from the raw status, and only the text below
-                            ' goes through IsNullDb.
-                            If .Item("OnlineStatus") = "ONLINE" Then
+                            ' The colour and the text below both read the status through IsNullDb.
+                            If sqlLibControl.IsNullDb(.Item("OnlineStatus"), "N/A") = "ONLINE" Then
                                 lblStatus.ForeColor = Color.Green
                             Else
                                 lblStatus.ForeColor = Color.DarkOrange

@@ -89,7 +89,7 @@ Public Class ucServerInfo
     End Sub
 #End Region
 
-    Public Function PingResult(ByVal RoundTrip As Integer) As System.Net.NetworkInformation.PingReply
+    Public Function PingResult(ByRef RoundTrip As Integer) As System.Net.NetworkInformation.PingReply
         Dim pingtext As String
         Dim pinger As System.Net.NetworkInformation.Ping
         Dim pingOpts As System.Net.NetworkInformation.PingOptions
@@ -98,7 +98,12 @@ Public Class ucServerInfo
         pingOpts = New System.Net.NetworkInformation.PingOptions
         ' Waits up to 10000 ms with a 43-byte ASCII payload. The reply is returned whatever its
         ' Status, so callers must check it.
-        Dim result As System.Net.NetworkInformation.PingReply = pinger.Send(sqlControl.Settings.Server_Address, 10000, System.Text.ASCIIEncoding.ASCII.GetBytes(pingtext), pingOpts)
+        Dim result As System.Net.NetworkInformation.PingReply
+        Try
+            result = pinger.Send(sqlControl.Settings.Server_Address, 10000, System.Text.ASCIIEncoding.ASCII.GetBytes(pingtext), pingOpts)
+        Finally
+            pinger.Dispose()
+        End Try
         If result.Status = Net.NetworkInformation.IPStatus.Success Then
             RoundTrip = CInt(result.RoundtripTime)
         End If

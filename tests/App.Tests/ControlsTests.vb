@@ -50,6 +50,9 @@ Public Class ControlsTests
         Assert.Equal("v2", about.ProductDisplayVersion)
         Dim info As New ucServerInfo(New GalteZa.SqlLib With {.Settings = New GalteZa.SQLLibConnectionSettings With {.Server_Address = "127.0.0.1"}})
         Assert.False(info.IsWmiEnabled())
+        Dim roundTrip As Integer = -1
+        Assert.Equal(Net.NetworkInformation.IPStatus.Success, info.PingResult(roundTrip).Status)
+        Assert.True(roundTrip >= 0)
         Assert.ThrowsAny(Of Exception)(Function() info.ExecuteWmiQuery("SELECT Name FROM Win32_Processor"))
     End Sub
 

@@ -274,12 +274,14 @@ namespace FenviRo
 			{
 				PinToTaskBar(true);
 				this.Dispose();
+				return;
 			}
 
 			if (UnpinFromTaskbar)
 			{
 				PinToTaskBar(false);
 				this.Dispose();
+				return;
 			}
 
 			HideDebugIcons();

@@ -113,8 +113,7 @@ Public Class frmRepositoryMain
     Public Event RepositoryItemsSelected(ItemType As GalteZaRepository.Repository.DLRepositoryCollection.RepositoryType_Enum, ServersDetails As List(Of GalteZa.Interfaces.DLGlobalInterfaces.IRepositoryServer))
     Public Event RepositoryContextItemClicked(sender As Object, e As System.Windows.Forms.ToolStripItemClickedEventArgs)
     Private Sub UcRepository1_RepositoryItemSelected(ItemType As GalteZaRepository.Repository.DLRepositoryCollection.RepositoryType_Enum, ServerDetails As GalteZa.Interfaces.DLGlobalInterfaces.IRepositoryServer, GroupDetails As GalteZa.Interfaces.DLGlobalInterfaces.IRepositoryGroup) Handles UcRepository1.RepositoryItemSelected
-        ' Subscribers always receive Nothing for the group, whatever the control supplied.
-        RaiseEvent RepositoryItemSelected(ItemType, ServerDetails, Nothing)
+        RaiseEvent RepositoryItemSelected(ItemType, ServerDetails, GroupDetails)
     End Sub
     Private Sub UcRepository1_RepositoryItemsSelected(ItemType As GalteZaRepository.Repository.DLRepositoryCollection.RepositoryType_Enum, ServersDetails As List(Of GalteZa.Interfaces.DLGlobalInterfaces.IRepositoryServer)) Handles UcRepository1.RepositoryItemsSelected
         RaiseEvent RepositoryItemsSelected(ItemType, ServersDetails)

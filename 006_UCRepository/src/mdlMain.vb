@@ -32,13 +32,12 @@ Module mdlMain
                                  DLLogger.Log_To.EventLog
                     .logFilename = Replace(Application.ProductName, " ", "") & ".log"
                 Else
-                    ' The With block still refers to the original logger. The next two lines
-                    ' therefore apply to that original logger, while Wrapper receives the passed
-                    ' one.
+                    ' The With block still refers to the original logger, so the next two lines
+                    ' name MyLogger, which is now the passed one.
                     MyLogger = currentLogger
                 End If
-                .WriteToLog("UcReposirory Log Initilized", DLLogger.LogSeverity_Enum.TL_Detailed_Debug)
-                .Default_Severity = DLLogger.LogSeverity_Enum.TL_Info
+                MyLogger.WriteToLog("UcReposirory Log Initilized", DLLogger.LogSeverity_Enum.TL_Detailed_Debug)
+                MyLogger.Default_Severity = DLLogger.LogSeverity_Enum.TL_Info
                 ' Wrapper is built only once. Later calls with another logger do not rebuild it.
                 If Wrapper Is Nothing Then
                     Wrapper = New DLProjectWrapper(MyLogger)

@@ -93,7 +93,7 @@ Public Class UCRepositoryConfig
         End With
     End Sub
 
-    Private Sub saveSettingsToReg()
+    Private Sub saveSettingsToReg(repositoryDatabase As String)
         Try
             With Me.DlsqlAuthDialog1.ConnectionSettings
                 Reg.SetValue("Server_Address", .Server_Address, Microsoft.Win32.RegistryValueKind.String)
@@ -102,8 +102,8 @@ Public Class UCRepositoryConfig
                 Reg.SetValue("Authentication_Type", .Authentication_Type, Microsoft.Win32.RegistryValueKind.String)
                 Reg.SetValue("Username", .Username, Microsoft.Win32.RegistryValueKind.String)
                 Reg.SetValue("Password", .Password, Microsoft.Win32.RegistryValueKind.String)
-                ' The repository database that auto-detect finds on the server, whatever its name.
-                Reg.SetValue("Database", autoDetectRepositoryDatabase(), Microsoft.Win32.RegistryValueKind.String)
+                ' The repository database that auto-detect found on the server, whatever its name.
+                Reg.SetValue("Database", repositoryDatabase, Microsoft.Win32.RegistryValueKind.String)
                 ' Stored as the text True or False, matching the "True" default that
                 ' loadSettingsFromReg reads.
                 Reg.SetValue("InstantGroups", Me.chkInstantGroups.Checked, Microsoft.Win32.RegistryValueKind.String)
@@ -235,10 +235,12 @@ Public Class UCRepositoryConfig
 
     Private Sub _SaveButtonClick()
         Try
-            ' And does not short-circuit, so the detect query runs even when validation failed.
-            If DlsqlAuthDialog1.ConnectionValidate = GalteZa.SqlLib.Connection_Status_Enum.Connected And autoDetectRepositoryDatabase() <> "" Then
+            ' Both run, so the detect query runs even when validation failed; its result is saved.
+            Dim connected As Boolean = DlsqlAuthDialog1.ConnectionValidate = GalteZa.SqlLib.Connection_Status_Enum.Connected
+            Dim repositoryDatabase As String = autoDetectRepositoryDatabase()
+            If connected And repositoryDatabase <> "" Then
 
-                saveSettingsToReg()
+                saveSettingsToReg(repositoryDatabase)
                 ' Settings are written before the event so the host reloads the new values.
                 RaiseEvent AskingToReloadRepository()
 

@@ -67,7 +67,7 @@ namespace GalteZa.DLCoreEngineCs.Common
             return argsOut;
         }
 
-        private string[] ReadNesetedXmlConfigFile(string configFile)
+        private string[] ReadNestedXmlConfigFile(string configFile)
         {
             string[] argsOut = new string[0];
 
@@ -140,7 +140,7 @@ namespace GalteZa.DLCoreEngineCs.Common
 
         public void AddArgsFromXmlFile(string xmlFile)
         {
-            var argsFromFile = ReadNesetedXmlConfigFile(xmlFile);
+            var argsFromFile = ReadNestedXmlConfigFile(xmlFile);
             var argsLen = Args.Length;
             // A file with no text nodes yields an empty array and adds nothing.
             Array.Resize(ref Args, Args.Length + argsFromFile.Length);
@@ -197,10 +197,8 @@ namespace GalteZa.DLCoreEngineCs.Common
         }
 
 
-        public object TrySetArgumentsInClass(object TargetClass)
+        public object TrySetArgumentsInClass(object targetClass)
         {
-            var c = TargetClass;
-
             foreach (var a in Args)
             {
                 var pos = a.IndexOf(ArgumentEq, StringComparison.Ordinal);
@@ -208,7 +206,7 @@ namespace GalteZa.DLCoreEngineCs.Common
                 var key = a.Substring(0, pos);
                 object value = a.Replace(key + ArgumentEq, "");
 
-                foreach (var p in c.GetType().GetProperties())
+                foreach (var p in targetClass.GetType().GetProperties())
                     if (p.Name.ToLower().StartsWith(key.Remove(0, 1).ToLower()))
                     {
                         try
@@ -216,7 +214,7 @@ namespace GalteZa.DLCoreEngineCs.Common
                             // Convert.ChangeType handles primitive types and strings; enums and
                             // nullable types throw and are logged, and the next matching property
                             // is tried.
-                            p.SetValue(c, Convert.ChangeType(value, p.PropertyType), null);
+                            p.SetValue(targetClass, Convert.ChangeType(value, p.PropertyType), null);
                         }
                         catch (Exception ex)
                         {
@@ -228,7 +226,7 @@ namespace GalteZa.DLCoreEngineCs.Common
                     }
             }
 
-            return c;
+            return targetClass;
         }
         /// <summary>
         /// Errors are dropped silently when no project wrapper is set.

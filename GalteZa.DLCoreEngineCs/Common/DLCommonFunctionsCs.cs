@@ -51,8 +51,7 @@ namespace GalteZa.DLCoreEngineCs.Common
         /// </summary>
         public static string GetBestSizeUnit(double sizeInKb, int roundDigits = 2)
         {
-            // Declared dynamic, but always built from strings, so the return is a string.
-            dynamic sizeString = "";
+            var sizeString = "";
 
             if (sizeInKb < 1024)
                 sizeString += $"{Math.Round(sizeInKb, roundDigits)}kb";

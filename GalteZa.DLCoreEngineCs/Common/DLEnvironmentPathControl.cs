@@ -22,7 +22,7 @@ namespace GalteZa.DLCoreEngineCs.Common
         {
             var environmentPath = Environment.GetEnvironmentVariable("Path", EnvironmentVariableTarget.Machine);
             // Null when the machine Path variable is missing, and then every other member throws.
-            CurrentPath = environmentPath?.Split(Convert.ToChar(";")).ToList();
+            CurrentPath = environmentPath?.Split(';').ToList();
         }
 
         public void AddFolderToPath(string folderName)

@@ -45,7 +45,7 @@ namespace GalteZa.DLCoreEngineCs.Data
 
                         // Yes/no columns render as checkbox markup. Only a true value gives "[x]";
                         // false and DBNull both give "[]".
-                        if (dcol.DataType == Type.GetType("System.Boolean"))
+                        if (dcol.DataType == typeof(bool))
                         {
                             if (val.Equals(true))
                                 val = "[x]";
@@ -77,8 +77,8 @@ namespace GalteZa.DLCoreEngineCs.Data
             }
             return table;
         }
-        #endregion Methods
+        #endregion Public Helper Methods
     }
-    #endregion Builders
+    #endregion DataPreviewGenerator
 
 }

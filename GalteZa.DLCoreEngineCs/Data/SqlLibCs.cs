@@ -23,7 +23,7 @@ namespace GalteZa.DLCoreEngineCs.Data
         public DLProjectWrapper PW { get; set; }
 
         /// <summary>
-        /// After connection is attempted to be established SqlServerVersioon is returned
+        /// After connection is attempted to be established SqlServerVersion is returned
         /// If ConnectionStatus==Unknown then will return string._Empty
         /// </summary>
         public string SqlServerVersion
@@ -287,9 +287,7 @@ namespace GalteZa.DLCoreEngineCs.Data
             ConnectionStatus cs = ConnectionStatus.Unknown;
             try
             {
-                string sql = Settings.ConnectionString;
-
-                using (SqlConnection conn = new SqlConnection(sql))
+                using (SqlConnection conn = new SqlConnection(Settings.ConnectionString))
                 {
                     int to = Settings.ConnectionTimeout;
                     // The timeout is in seconds and is converted to milliseconds for the
@@ -342,38 +340,29 @@ namespace GalteZa.DLCoreEngineCs.Data
 
         private async Task<SqlConnection> _openConnectionAsync()
         {
-            SqlConnection cs;
-            try
+            SqlConnection conn = new SqlConnection(Settings.ConnectionString);
+            int to = Settings.ConnectionTimeout;
+            if (to > 0) // When 0 slows thread and .cancel seems to have no effec at all
             {
-                SqlConnection conn = new SqlConnection(Settings.ConnectionString);
-                int to = Settings.ConnectionTimeout;
-                if (to > 0) // When 0 slows thread and .cancel seems to have no effec at all
+                try
                 {
-                    try
-                    {
-                        CancellationToken canceltoken = new CancellationTokenSource((1000 * to)).Token;
-                        await conn.OpenAsync(canceltoken);
-                    }
-                    catch (Exception ex)
-                    {
-                        if (ex.Message.Contains("A task was canceled"))
-                        {
-                            throw new Exception("Internal Timeout Enforcement", ex);
-                        }
-                        throw;
-                    }
+                    CancellationToken canceltoken = new CancellationTokenSource((1000 * to)).Token;
+                    await conn.OpenAsync(canceltoken);
                 }
-                else
+                catch (Exception ex)
                 {
-                    await conn.OpenAsync();
+                    if (ex.Message.Contains("A task was canceled"))
+                    {
+                        throw new Exception("Internal Timeout Enforcement", ex);
+                    }
+                    throw;
                 }
-                cs = conn;
             }
-            catch
+            else
             {
-                throw;
+                await conn.OpenAsync();
             }
-            return cs;
+            return conn;
         }
 
 
@@ -381,11 +370,11 @@ namespace GalteZa.DLCoreEngineCs.Data
         {
             DataTable ret = null;
 
-            using (SqlDataAdapter cmd = new SqlDataAdapter(SqlCommandText, conn))
+            using (SqlDataAdapter adapter = new SqlDataAdapter(SqlCommandText, conn))
             {
                 ret = new DataTable();
                 // Fill runs on a thread-pool thread, and the result is awaited.
-                await Task.Run(() => { cmd.Fill(ret); });
+                await Task.Run(() => { adapter.Fill(ret); });
             }
 
             return ret;

@@ -36,7 +36,6 @@ Public Class DLLogger
         LogError = 16
         Exception = 16
         TL_Errors_Only = 16
-        LogSeverityAndOversubscribed = 16
         Critical = 32
     End Enum
 

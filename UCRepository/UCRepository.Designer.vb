@@ -11,7 +11,7 @@ Partial Class UCRepository
         Me.Thread_DTLoader = New System.ComponentModel.BackgroundWorker()
         Me.mnu_Repository_Main = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.mnuMain_Reload = New System.Windows.Forms.ToolStripMenuItem()
-        Me.mnuMain_RefreshIntantGroups = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuMain_RefreshInstantGroups = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripSeparator()
         Me.mnuMain_Configuration = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem2 = New System.Windows.Forms.ToolStripSeparator()
@@ -103,7 +103,7 @@ Partial Class UCRepository
         'mnu_Repository_Main
         '
         Me.mnu_Repository_Main.Font = New System.Drawing.Font("Calibri", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.mnu_Repository_Main.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuMain_Reload, Me.mnuMain_RefreshIntantGroups, Me.ToolStripMenuItem1, Me.mnuMain_Configuration, Me.ToolStripMenuItem2, Me.mnuMain_Version_Disabled, Me.mnuDebug})
+        Me.mnu_Repository_Main.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuMain_Reload, Me.mnuMain_RefreshInstantGroups, Me.ToolStripMenuItem1, Me.mnuMain_Configuration, Me.ToolStripMenuItem2, Me.mnuMain_Version_Disabled, Me.mnuDebug})
         Me.mnu_Repository_Main.Name = "mnu_Repository_Main"
         Me.mnu_Repository_Main.Size = New System.Drawing.Size(307, 126)
         '
@@ -115,12 +115,12 @@ Partial Class UCRepository
         Me.mnuMain_Reload.Size = New System.Drawing.Size(306, 22)
         Me.mnuMain_Reload.Text = "&Reload Repository"
         '
-        'mnuMain_RefreshIntantGroups
+        'mnuMain_RefreshInstantGroups
         '
-        Me.mnuMain_RefreshIntantGroups.Image = CType(resources.GetObject("mnuMain_RefreshIntantGroups.Image"), System.Drawing.Image)
-        Me.mnuMain_RefreshIntantGroups.Name = "mnuMain_RefreshIntantGroups"
-        Me.mnuMain_RefreshIntantGroups.Size = New System.Drawing.Size(306, 22)
-        Me.mnuMain_RefreshIntantGroups.Text = "Refresh Instant Groups (by status, version)"
+        Me.mnuMain_RefreshInstantGroups.Image = CType(resources.GetObject("mnuMain_RefreshInstantGroups.Image"), System.Drawing.Image)
+        Me.mnuMain_RefreshInstantGroups.Name = "mnuMain_RefreshInstantGroups"
+        Me.mnuMain_RefreshInstantGroups.Size = New System.Drawing.Size(306, 22)
+        Me.mnuMain_RefreshInstantGroups.Text = "Refresh Instant Groups (by status, version)"
         '
         'ToolStripMenuItem1
         '

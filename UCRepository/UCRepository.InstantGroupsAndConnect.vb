@@ -21,18 +21,18 @@ Partial Public Class UCRepository
 
         ' The clone is returned unchanged when numbers are not shown or drawing fails, so callers
         ' always get an image.
-        Dim nMen As Bitmap = theImage.Clone
+        Dim numberedImage As Bitmap = theImage.Clone
         Try
             If FX Is Nothing Then
                 FX = New GalteZa.Effects.DLEffects(PW)
             End If
             If Me.GroupNumberDisplay = GroupNumberDisplayEnum.DisplayIconNumber Then
-                nMen = FX.embedNumberInIcon(thenumber, theImage, BackColor, ForeColor)
+                numberedImage = FX.embedNumberInIcon(thenumber, theImage, BackColor, ForeColor)
             End If
         Catch ex As Exception
             Me.ReportError(ex)
         End Try
-        Return nMen
+        Return numberedImage
     End Function
 
     Private Function InitDefaultRepositorySQLConnection() As GalteZa.SQLLibConnectionSettings
@@ -239,7 +239,7 @@ Partial Public Class UCRepository
         Return Result
     End Function
 
-    Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1_OnlineStatus.DoWork
+    Private Sub BackgroundWorker1_OnlineStatus_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1_OnlineStatus.DoWork
         ' Errors are reported here. RunWorkerCompleted still runs, so the flag is set and grouping
         ' proceeds with whatever was loaded.
         Try
@@ -264,7 +264,7 @@ Partial Public Class UCRepository
     End Sub
 
 
-    Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1_OnlineStatus.RunWorkerCompleted
+    Private Sub BackgroundWorker1_OnlineStatus_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1_OnlineStatus.RunWorkerCompleted
         Me.Background1Complete = True
         WriteToLog("BackgroundWorker1_RunWorkerCompleted")
         Me.ShowInstantGroupsWhenBackgroundIsDone()
@@ -407,7 +407,7 @@ Partial Public Class UCRepository
         Me.ConnectSelectedServer_SSMS()
     End Sub
 
-    Private Sub ProfilerToolStripMenuItem_Click(sender As Object, e As EventArgs) _
+    Private Sub cMenu_Connect_Profiler_Click(sender As Object, e As EventArgs) _
         Handles cMenu_Connect_Profiler.Click
 
 

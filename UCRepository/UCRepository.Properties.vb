@@ -378,11 +378,8 @@ Partial Public Class UCRepository
 
     Public ReadOnly Property selectedServer() As String
         Get
-            Dim eServer As String = Nothing
-
             ' The key is matched in any case, as findFirstKnownImageType matches it.
-            eServer = GetSelectedItemByImageKeyRecursive(TreeView1.SelectedNode, "Server")
-            Return eServer
+            Return GetSelectedItemByImageKeyRecursive(TreeView1.SelectedNode, "Server")
 
         End Get
     End Property
@@ -465,9 +462,9 @@ Partial Public Class UCRepository
 
         ' A Nothing SelectedItem throws here when the lambda reads ImageKey. Called from
         ' SetSelectedItemPath, that exception lands in its Catch and is logged.
-        Dim ncnt As Integer = Array.FindIndex(aryImageTypes, Function(x) SelectedItem.ImageKey.StartsWith(x, StringComparison.OrdinalIgnoreCase))
-        If ncnt >= 0 Then
-            retval = aryImageTypes(ncnt)
+        Dim typeIndex As Integer = Array.FindIndex(aryImageTypes, Function(x) SelectedItem.ImageKey.StartsWith(x, StringComparison.OrdinalIgnoreCase))
+        If typeIndex >= 0 Then
+            retval = aryImageTypes(typeIndex)
         ElseIf SelectedItem.Parent IsNot Nothing Then
             retval = findFirstKnownImageType(SelectedItem.Parent)
         End If
@@ -488,30 +485,23 @@ Partial Public Class UCRepository
     End Property
     Public ReadOnly Property selectedTable() As String
         Get
-            Dim eTable As String = GetSelectedItemByImageKeyRecursive(TreeView1.SelectedNode, "table")
-            Return eTable
+            Return GetSelectedItemByImageKeyRecursive(TreeView1.SelectedNode, "table")
         End Get
     End Property
     Public ReadOnly Property selectedStoredProcedureOrFunction() As String
         Get
-            Dim eCodeObject As String = GetSelectedItemByImageKeyRecursive(TreeView1.SelectedNode, "code")
-
-            Return eCodeObject
+            Return GetSelectedItemByImageKeyRecursive(TreeView1.SelectedNode, "code")
         End Get
     End Property
     Public ReadOnly Property selectedDatabase() As String
         Get
-            Dim eDatabase As String = GetSelectedItemByImageKeyRecursive(TreeView1.SelectedNode, "database")
-
-            Return eDatabase
+            Return GetSelectedItemByImageKeyRecursive(TreeView1.SelectedNode, "database")
         End Get
     End Property
     Public ReadOnly Property selectedGroup() As String
         Get
             ' Same substring rule: the image key must contain "Group" in any case.
-            Dim eGroup As String = GetSelectedItemByImageKeyRecursive(TreeView1.SelectedNode, "Group")
-
-            Return eGroup
+            Return GetSelectedItemByImageKeyRecursive(TreeView1.SelectedNode, "Group")
         End Get
     End Property
 

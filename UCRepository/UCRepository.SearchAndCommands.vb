@@ -274,14 +274,14 @@ Partial Public Class UCRepository
         txtSuperSearch.Select()
     End Sub
 
-    Private Sub DlAlphaButton2_ButtonClick(sender As System.Object, e As System.EventArgs) Handles btnRefresh.ButtonClick
+    Private Sub btnRefresh_ButtonClick(sender As System.Object, e As System.EventArgs) Handles btnRefresh.ButtonClick
         FillTree(False, False)
     End Sub
 #Region "Ribbon Button Actions"
     Private Sub _showConfig()
         RaiseEvent RepositoryRequestConfig()
     End Sub
-    Private Sub btnConfig_ButtonClick(sender As System.Object, e As System.EventArgs) Handles btnMore.ButtonClick
+    Private Sub btnMore_ButtonClick(sender As System.Object, e As System.EventArgs) Handles btnMore.ButtonClick
 
         _showConfig()
 
@@ -407,7 +407,7 @@ Partial Public Class UCRepository
     End Sub
 
 
-    Private Sub PropertiesToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles mnuEditObjectDetails.Click
+    Private Sub mnuEditObjectDetails_Click(sender As System.Object, e As System.EventArgs) Handles mnuEditObjectDetails.Click
         getItemProperties()
     End Sub
 
@@ -428,11 +428,11 @@ Partial Public Class UCRepository
     End Sub
 
     Private Sub txtSuperSearch_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtSuperSearch.TextChanged
-        _textbox1Popup()
+        _searchSuggestionsPopup()
 
     End Sub
 
-    Private Sub _textbox1Popup()
+    Private Sub _searchSuggestionsPopup()
         Dim loc As Point
         loc.X = txtSuperSearch.Left + 14
 
@@ -698,7 +698,6 @@ Partial Public Class UCRepository
                 End If
 
                 MySQLLibMulti.SQLLibCollection.Add(tSqlLibTemp)
-                tSqlLibTemp = Nothing
             Next
 
 
@@ -741,7 +740,6 @@ Partial Public Class UCRepository
                 End If
 
                 myRepositoryServersSqlLibMultiplier.SQLLibCollection.Add(tSqlLibTemp)
-                tSqlLibTemp = Nothing
             Next
 
 

@@ -24,7 +24,7 @@ Partial Public Class UCRepository
 
 #End Region
 
-    Private Sub mnuMain_RefreshIntantGroups_Click(sender As Object, e As EventArgs) Handles mnuMain_RefreshIntantGroups.Click
+    Private Sub mnuMain_RefreshInstantGroups_Click(sender As Object, e As EventArgs) Handles mnuMain_RefreshInstantGroups.Click
         ' Dropping the tables makes the rebuilt tree check every server again.
         DT_ServersByStatus = Nothing
         DT_ServersByVersion = Nothing
@@ -521,8 +521,8 @@ Partial Public Class UCRepository
         End If
         Try
             ' This matches on node Name across all levels, not on the displayed text.
-            Dim x() = TreeView1.Nodes.Find(NodeName, True)
-            For Each xNode In x
+            Dim foundNodes() = TreeView1.Nodes.Find(NodeName, True)
+            For Each xNode In foundNodes
                 xNode.ImageKey = NodeImageKey
                 xNode.SelectedImageKey = NodeImageKey
             Next

@@ -43,7 +43,7 @@ Partial Public Class UCRepository
     Friend WithEvents MoreActionsToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents CopyConnectionStringToClipboardToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem6 As ToolStripSeparator
-    Friend WithEvents mnuMain_RefreshIntantGroups As ToolStripMenuItem
+    Friend WithEvents mnuMain_RefreshInstantGroups As ToolStripMenuItem
     Friend WithEvents ExpandToolStripMenuItem As ToolStripMenuItem
     ''' <summary>
     ''' A BackgroundWorker runs one job at a time and RunWorkerAsync on a busy one throws, so loads
@@ -59,7 +59,7 @@ Partial Public Class UCRepository
     Friend WithEvents bgGetDatabaseObjects5 As System.ComponentModel.BackgroundWorker
     Friend WithEvents ImageList1_16x16 As System.Windows.Forms.ImageList
 
-#Region "   TypeDefs0   "
+#Region "   Events   "
     ''' <summary>
     ''' RaiseEvent on any of these does nothing when no handler is attached, so the control works
     ''' without a host listening.

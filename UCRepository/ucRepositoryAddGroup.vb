@@ -26,8 +26,7 @@ Public Class ucRepositoryAddGroup
 
     Public Property ProjectWrapper As GalteZa.Common.DLProjectWrapper
         Get
-            Dim returnVal As Common.DLProjectWrapper = PW
-            Return returnVal
+            Return PW
 
         End Get
         Set(ByVal value As Common.DLProjectWrapper)
@@ -40,7 +39,7 @@ Public Class ucRepositoryAddGroup
     ''' </summary>
     Private Sub ReportError(ByVal ex As System.Exception,
                                   Optional ByVal sName As String = "",
-                                  Optional ByVal overrideDefaultSeverity As DLLogger.LogSeverity_Enum = DLLogger.LogSeverity_Enum.LogSeverityAndOversubscribed,
+                                  Optional ByVal overrideDefaultSeverity As DLLogger.LogSeverity_Enum = DLLogger.LogSeverity_Enum.Error,
                                   Optional ByVal includeMsgBox As Boolean = False,
                                   Optional ByVal extraInfo As String = Nothing)
 

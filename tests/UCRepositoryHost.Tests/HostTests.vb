@@ -143,7 +143,7 @@ Public Class HostTests
             _f.Window.UcRepository1.FillTree()
             Assert.True(waitFor("Online"))
             items.ServerSave("Local", _f.Settings(password:="wrong"), Nothing, guid)
-            GetType(Global.UCRepository.UCRepository).GetMethod("mnuMain_RefreshIntantGroups_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(_f.Window.UcRepository1, {Nothing, EventArgs.Empty})
+            GetType(Global.UCRepository.UCRepository).GetMethod("mnuMain_RefreshInstantGroups_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(_f.Window.UcRepository1, {Nothing, EventArgs.Empty})
             Assert.True(waitFor("Login Failed"))
             Assert.Single(instantGroups())
             Assert.Equal("Login Failed", items.serverLoadDr(guid)("LastConnectionStatus"))

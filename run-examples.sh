@@ -1,6 +1,6 @@
 #!/usr/bin/env bash
 # Runs the library examples: GalteZa.DLCoreEngineCs's console example against a SQL Server stand-in it starts on
-# 127.0.0.1,14331, then the SelviTra/004 controls example under Xvfb (unless DISPLAY is set), in a
+# 127.0.0.1,14331, then the SelviTra/App controls example under Xvfb (unless DISPLAY is set), in a
 # folder whose Register.exe is the recording stand-in (calls go to $STUB_LOG).
 set -u
 cd "$(dirname "$0")"

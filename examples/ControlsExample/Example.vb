@@ -1,5 +1,5 @@
 ''' <summary>
-''' One form with a gradient caption and panel (SelviTra), an about box and contact links (004). The
+''' One form with a gradient caption and panel (SelviTra), an about box and contact links (App). The
 ''' register button runs .\Register.exe from the current folder.
 ''' </summary>
 Module Example

@@ -10,8 +10,7 @@ Public Class ucServerInfo
 
     Public Property logicalServerName As String
         Get
-            Dim returnName As String = txtServerLogicalName.Caption
-            Return returnName
+            Return txtServerLogicalName.Caption
         End Get
         Set(ByVal value As String)
             Me.txtServerLogicalName.caption = value
@@ -20,8 +19,7 @@ Public Class ucServerInfo
 
     Public ReadOnly Property LastException As Exception
         Get
-            Dim returnName As Exception = _lastException
-            Return returnName
+            Return _lastException
         End Get
     End Property
 
@@ -32,8 +30,7 @@ Public Class ucServerInfo
 
     Public Property ShowCloseButton As Boolean
         Get
-            Dim returnVar As Boolean = btnClose.Visible
-            Return returnVar
+            Return btnClose.Visible
         End Get
         Set(ByVal value As Boolean)
             btnClose.Visible = value
@@ -42,7 +39,7 @@ Public Class ucServerInfo
 
 #Region "Standard Error Reporting"
     Private Overloads Sub ReportError(ByVal ex As Exception, Optional ByVal sName As String = "",
-                                       Optional ByVal overrideDefaultSeverity As DLLogger.LogSeverity_Enum = 16, Optional ByVal includeMsgBox As Boolean = False,
+                                       Optional ByVal overrideDefaultSeverity As DLLogger.LogSeverity_Enum = DLLogger.LogSeverity_Enum.Error, Optional ByVal includeMsgBox As Boolean = False,
                                        Optional ByVal extraInfo As String = Nothing)
         ' The exception is kept even without a ProjectWrapper, and failures while reporting are
         ' swallowed, so this method never throws.
@@ -62,7 +59,7 @@ Public Class ucServerInfo
     ''' <summary>
     ''' Produces lines such as "[ucServerInfo].[setData] &gt;text".
     ''' </summary>
-    Private Sub WriteDebug(ByVal sText As String, Optional Sev As GalteZa.DLLogger.LogSeverity_Enum = 2, Optional ByVal FunctionName As String = "")
+    Private Sub WriteDebug(ByVal sText As String, Optional Sev As GalteZa.DLLogger.LogSeverity_Enum = GalteZa.DLLogger.LogSeverity_Enum.Info, Optional ByVal FunctionName As String = "")
         Try
             Dim outputString As String = "[ucServerInfo]"
             If FunctionName <> "" Then
@@ -255,7 +252,7 @@ Public Class ucServerInfo
     ''' <summary>
     ''' Refresh only reloads over an existing connection and never tries to connect.
     ''' </summary>
-    Private Sub DlAlphaButton1_ButtonClick(sender As Object, e As MouseEventArgs) Handles btnRefresh.ButtonClick
+    Private Sub btnRefresh_ButtonClick(sender As Object, e As MouseEventArgs) Handles btnRefresh.ButtonClick
         If Not (sqlControl Is Nothing) Then
             If sqlControl.CurrentConnectionStatus = SqlLib.Connection_Status_Enum.Connected Then
                 setData()

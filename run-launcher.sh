@@ -1,5 +1,5 @@
 #!/usr/bin/env bash
-# Starts the launcher (005) under Xvfb (unless DISPLAY is set), with its arguments. The programs it
+# Starts the launcher (FenviRo) under Xvfb (unless DISPLAY is set), with its arguments. The programs it
 # starts are the recording stand-in stubs/programs/record (their calls go to $STUB_LOG): links to it
 # named after each program are put first on PATH, SSMS is registered under App Paths, and the
 # products named in PRODUCTS (default "ClipTable LogTableViewer"; "" for none) are registered as
@@ -10,7 +10,7 @@
 set -u
 cd "$(dirname "$0")"
 root=$(pwd)
-[ -f 005_FenviRo/src/bin/Debug/net48/FenviRo.exe ] || dotnet build BackEnd.sln -v q -nologo -clp:ErrorsOnly || exit 1
+[ -f FenviRo/bin/Debug/net48/FenviRo.exe ] || dotnet build BackEnd.sln -v q -nologo -clp:ErrorsOnly || exit 1
 bin=$(mktemp -d)
 trap 'rm -rf "$bin"' EXIT
 products="ClipTable DatabaseFileExplorer LogTableViewer SqlTableZip SuperBulkCopy SqlStripes DCC LoggerConsole"
@@ -28,5 +28,5 @@ for p in $products; do
   esac
 done
 csharp -e "$code" >/dev/null
-cd 005_FenviRo/src/bin/Debug/net48
+cd FenviRo/bin/Debug/net48
 if [ -n "${DISPLAY:-}" ]; then mono FenviRo.exe "$@"; else xvfb-run -a -s "-screen 0 1280x900x24" mono FenviRo.exe "$@"; fi

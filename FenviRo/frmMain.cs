@@ -30,7 +30,7 @@ namespace FenviRo
 		}
 
 		/// <summary>
-		/// Override for testing puproses
+		/// Override for testing purposes
 		/// </summary>
 		public bool FakeNotInstalled { get; set; }
 
@@ -116,9 +116,8 @@ namespace FenviRo
 		{
 			// Removes every "DL:" in the tag. Enum.Parse is case-sensitive and throws when the
 			// rest names no ProductsEnum member.
-			string msg = tag.Replace("DL:", "");
-			DLProductInfo.ProductsEnum Product = (DLProductInfo.ProductsEnum)Enum.Parse(typeof(DLProductInfo.ProductsEnum), msg);
-			return Product;
+			string productName = tag.Replace("DL:", "");
+			return (DLProductInfo.ProductsEnum)Enum.Parse(typeof(DLProductInfo.ProductsEnum), productName);
 		}
 
 		private string GetProductNameByTag(string tag)
@@ -181,7 +180,7 @@ namespace FenviRo
 				labelNotInstalled.Visible = false;
 			}
 
-			//Set Spiltter Distance
+			//Set Splitter Distance
 			int heightOfIconRow = dlAlphaButtonClipTable.Height;
 			// Assumes three tiles per row, each as tall as the ClipTable tile. Tiles hidden by
 			// HideDebugIcons still count when installed. For example, 4 installed rounds up to 6,
@@ -432,8 +431,6 @@ namespace FenviRo
 		{
 			try
 			{
-				SqlLib snapshotSqlLib = new SqlLib();
-
 				string ssmsLaunchString = GetSsmsPath();
 
 				FadeOutHide();

@@ -1,5 +1,5 @@
 #!/usr/bin/env bash
-# Starts the repository window (006) against the SQL Server stand-in: builds if needed, starts the
+# Starts the repository window (UCRepositoryHost) against the SQL Server stand-in: builds if needed, starts the
 # stand-in on 127.0.0.1,${PORT:-14330} (data in ${DATA:-$HOME/.backend-sqldata}, user sa, password
 # ${PASSWORD:-Secret1!}), writes the MainRepository registry values for it when there are none yet,
 # and runs the window under Xvfb unless DISPLAY is set. The window offers to create the repository.
@@ -8,7 +8,7 @@
 set -u
 cd "$(dirname "$0")"
 port=${PORT:-14330}; data=${DATA:-$HOME/.backend-sqldata}; password=${PASSWORD:-Secret1!}
-[ -f 006_UCRepository/src/bin/Debug/net48/UCRepositoryHost.exe ] || dotnet build BackEnd.sln -v q -nologo -clp:ErrorsOnly || exit 1
+[ -f UCRepositoryHost/bin/Debug/net48/UCRepositoryHost.exe ] || dotnet build BackEnd.sln -v q -nologo -clp:ErrorsOnly || exit 1
 dotnet stubs/sqlserver/bin/Debug/net10.0/SqlServerStandIn.dll --port "$port" --data "$data" --user sa --password "$password" &
 standin=$!
 trap 'kill $standin' EXIT
@@ -30,6 +30,6 @@ if [ ! -f "$key/values.xml" ]; then
 </values>
 XML
 fi
-cd 006_UCRepository/src/bin/Debug/net48
+cd UCRepositoryHost/bin/Debug/net48
 export MONO_IOMAP=all
 if [ -n "${DISPLAY:-}" ]; then mono UCRepositoryHost.exe; else xvfb-run -a -s "-screen 0 1280x900x24" mono UCRepositoryHost.exe; fi

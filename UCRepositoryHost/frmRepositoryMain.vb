@@ -60,7 +60,7 @@ Public Class frmRepositoryMain
         Me.InitializeComponent()
         ' The designer sets LoggerObject to Nothing, so it stays Nothing unless a logger is passed
         ' in.
-        If Not loggerObject Is Nothing AndAlso Not loggerObject Is Nothing Then
+        If Not loggerObject Is Nothing Then
             Me.UcRepository1.LoggerObject = loggerObject
         End If
     End Sub
@@ -122,7 +122,7 @@ Public Class frmRepositoryMain
     ''' InitReg must run before InitRepositorySQLConnection, because that method reads its
     ''' connection values from Reg.
     ''' </summary>
-    Private Sub frmMain_Load(sender As Object, e As EventArgs, Optional ByVal myLogger As DLLogger = Nothing) Handles MyBase.Load
+    Private Sub frmRepositoryMain_Load(sender As Object, e As EventArgs, Optional ByVal myLogger As DLLogger = Nothing) Handles MyBase.Load
         Try
             Me.Text = ""
             Me.ControlBox = False
@@ -141,31 +141,31 @@ Public Class frmRepositoryMain
     End Sub
 
     Private Sub UcRepository1_RepositoryRequestAddEditGroupWindow(GroupName As String, RepositoryCollection As GalteZaRepository.Repository.DLRepositoryCollection) Handles UcRepository1.RepositoryRequestAddEditGroupWindow
-        Dim NewFrom As New frmRepositoryAddGroupHost
-        NewFrom.UcRepositoryAddGroup1.ExistingGroupname = GroupName
-        NewFrom.UcRepositoryAddGroup1.RepositoryCollection = RepositoryCollection
-        NewFrom.Left = Me.Left + (Me.Width)
-        NewFrom.Top = Me.Top
-        NewFrom.Show()
+        Dim NewForm As New frmRepositoryAddGroupHost
+        NewForm.UcRepositoryAddGroup1.ExistingGroupname = GroupName
+        NewForm.UcRepositoryAddGroup1.RepositoryCollection = RepositoryCollection
+        NewForm.Left = Me.Left + (Me.Width)
+        NewForm.Top = Me.Top
+        NewForm.Show()
     End Sub
     Private Sub UcRepository1_RepositoryRequestAddEditServerWindow(enforceInsert As Boolean, NewServerName As String, NewServerAddress As String, RepositoryCollection As GalteZaRepository.Repository.DLRepositoryCollection) Handles UcRepository1.RepositoryRequestAddEditServerWindow
-        Dim Frmx As New frmAddNewServerDialog
-        Frmx.Hide()
-        Frmx.Show()
+        Dim ServerDialog As New frmAddNewServerDialog
+        ServerDialog.Hide()
+        ServerDialog.Show()
 
-        Frmx.Left = Me.Left + (Me.Width)
-        Frmx.Top = Me.Top
+        ServerDialog.Left = Me.Left + (Me.Width)
+        ServerDialog.Top = Me.Top
 
-        Dim Ucx = Frmx.UcRepositoryAddServer1
-        Ucx.enforceInsert = enforceInsert
-        Ucx.RepositoryCollection = RepositoryCollection
-        Ucx.EditExistingServerAddress = NewServerAddress
-        Ucx.EditExistingServerName = NewServerName
+        Dim AddServer = ServerDialog.UcRepositoryAddServer1
+        AddServer.enforceInsert = enforceInsert
+        AddServer.RepositoryCollection = RepositoryCollection
+        AddServer.EditExistingServerAddress = NewServerAddress
+        AddServer.EditExistingServerName = NewServerName
         ' Or evaluates both tests. A non-null name or address, even an empty one, is treated as
         ' editing an existing server.
         If Not NewServerAddress Is Nothing Or Not NewServerName Is Nothing Then
             'IF editing, load existing data into inputs.
-            Frmx.UcRepositoryAddServer1.LoadAndFillServerDetails()
+            ServerDialog.UcRepositoryAddServer1.LoadAndFillServerDetails()
         End If
 
     End Sub
@@ -186,8 +186,8 @@ Public Class frmRepositoryMain
     Private Sub UcRepository1_RepositoryRequestServerInfo(ServerName As String, RepositoryCollection As GalteZaRepository.Repository.DLRepositoryCollection) Handles UcRepository1.RepositoryRequestServerInfo
         Try
             Me.Cursor = Cursors.WaitCursor
-            Dim Frmx As New frmRepositoryServerInfo
-            Frmx.UcServerInfo1.logicalServerName = ServerName
+            Dim ServerInfoForm As New frmRepositoryServerInfo
+            ServerInfoForm.UcServerInfo1.logicalServerName = ServerName
 
             Dim LocalSql As New SqlLib(UcRepository1.LoggerObject)
             Dim serverDr = RepositoryCollection.serverLoadDr(Nothing, Nothing, ServerName)
@@ -199,7 +199,7 @@ Public Class frmRepositoryMain
                 LocalSql.Settings.Database = "master"
             End If
 
-            Frmx.ShowServerInfo(LocalSql, LocalSql.Settings.Server_Address)
+            ServerInfoForm.ShowServerInfo(LocalSql, LocalSql.Settings.Server_Address)
         Catch ex As Exception
             ReportError(ex)
 

@@ -11,7 +11,6 @@ Public Class SQLLibConnectionSettings
         MSSQL = 0
         Standard = 0
         MySQL = 1
-        PostGrest = 2
         Postgresql = 2
     End Enum
 
@@ -52,7 +51,7 @@ Public Class SQLLibConnectionSettings
             Select Case Server_Type
                 Case Server_Type_Enum.MySQL
                     Return $"Server={Server_Address};Port={If(Server_Port > 0, Server_Port, 3306)};Database={Database};User ID={Username};Password={Password};Connection Timeout={ConnectionTimeout};Default Command Timeout={QueryTimeout};SslMode={If(Encrypt, "Required", "None")}"
-                Case Server_Type_Enum.PostGrest
+                Case Server_Type_Enum.Postgresql
                     Return $"Host={Server_Address};Port={If(Server_Port > 0, Server_Port, 5432)};Database={Database};Username={Username};Password={Password};Timeout={ConnectionTimeout};Command Timeout={QueryTimeout};SSL Mode={If(Encrypt, "Require", "Disable")}"
                 Case Else
                     Dim b As New System.Data.SqlClient.SqlConnectionStringBuilder With {

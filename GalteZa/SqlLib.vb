@@ -59,7 +59,7 @@ Public Class SqlLib
         Select Case Settings.Server_Type
             Case SQLLibConnectionSettings.Server_Type_Enum.MySQL
                 Return New MySqlConnector.MySqlConnection(Settings.ConnectionString)
-            Case SQLLibConnectionSettings.Server_Type_Enum.PostGrest
+            Case SQLLibConnectionSettings.Server_Type_Enum.Postgresql
                 Return New Npgsql.NpgsqlConnection(Settings.ConnectionString)
             Case Else
                 Return New SqlConnection(Settings.ConnectionString)
@@ -249,7 +249,7 @@ Public Class SqlLib
             Select Case Settings.Server_Type
                 Case SQLLibConnectionSettings.Server_Type_Enum.MySQL
                     Return "MySQL " & ExecuteCommand_GetSingleResult("SELECT VERSION()")
-                Case SQLLibConnectionSettings.Server_Type_Enum.PostGrest
+                Case SQLLibConnectionSettings.Server_Type_Enum.Postgresql
                     Dim v As String = ExecuteCommand_GetSingleResult("SELECT version()")
                     Return If(v Is Nothing, Nothing, v.Split({" on "}, StringSplitOptions.None)(0))
                 Case Else

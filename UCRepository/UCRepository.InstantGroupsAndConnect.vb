@@ -427,11 +427,11 @@ Partial Public Class UCRepository
                 If cf.IsGuid(co) Then
                     Dim ag As New Guid(co)
 
-                    Dim x As GalteZa.Interfaces.DLGlobalInterfaces.IRepositoryServer = RepositoryItems.serverLoad(ag)
+                    Dim server As GalteZa.Interfaces.DLGlobalInterfaces.IRepositoryServer = RepositoryItems.serverLoad(ag)
                     ' An unknown GUID yields a server without an address; that is logged and
                     ' Nothing is returned. A missing or non-GUID argument also returns Nothing.
-                    If x.serverAddress IsNot Nothing Then
-                        Return x
+                    If server.serverAddress IsNot Nothing Then
+                        Return server
                     Else
                         PW.WriteDebug("Invalid auto-connect guid sent: " & co, GalteZa.DLLogger.LogSeverity_Enum.Warning, GalteZa.DLLogger.LogSeverity_Enum.Debug)
                     End If

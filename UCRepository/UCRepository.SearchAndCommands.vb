@@ -665,7 +665,7 @@ Partial Public Class UCRepository
         ' Builds one SqlLib per selected server. forceTimeoutSec of 0 or more replaces the query
         ' timeout, while the default -1 keeps the stored one. On an error the servers added so far
         ' are still returned.
-        Dim MySQLLibMulti As New SQLLibMultiplier(PW.myLogger)
+        Dim selectedServersMultiplier As New SQLLibMultiplier(PW.myLogger)
         Try
 
             For Each SerVal In selectedServers
@@ -697,14 +697,14 @@ Partial Public Class UCRepository
 
                 End If
 
-                MySQLLibMulti.SQLLibCollection.Add(tSqlLibTemp)
+                selectedServersMultiplier.SQLLibCollection.Add(tSqlLibTemp)
             Next
 
 
         Catch ex As Exception
             ReportError(ex, "", LogSeverity_Enum.Error, False, Nothing)
         End Try
-        Return MySQLLibMulti
+        Return selectedServersMultiplier
 
     End Function
 

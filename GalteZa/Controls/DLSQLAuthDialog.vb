@@ -248,7 +248,7 @@ Namespace Global.GalteZaUC.UserControls
             Select Case ConnectionSettings.Server_Type
                 Case GalteZa.SQLLibConnectionSettings.Server_Type_Enum.MySQL
                     sql = "SHOW DATABASES"
-                Case GalteZa.SQLLibConnectionSettings.Server_Type_Enum.PostGrest
+                Case GalteZa.SQLLibConnectionSettings.Server_Type_Enum.Postgresql
                     sql = "SELECT datname FROM pg_database WHERE NOT datistemplate ORDER BY datname"
                 Case Else
                     sql = "SELECT name FROM sys.databases ORDER BY name"

@@ -32,7 +32,7 @@ Public Class RepositoryTests
 
     Private Function Target(address As String) As SQLLibConnectionSettings
         Return New SQLLibConnectionSettings With {.Server_Address = address, .Server_Port = 1433, .Username = "u", .Password = "p", .Database = "shop",
-                                                  .Server_Type = SQLLibConnectionSettings.Server_Type_Enum.PostGrest, .Server_Protocol = SQLLibConnectionSettings.Server_Protocol_Enum.TCPIP}
+                                                  .Server_Type = SQLLibConnectionSettings.Server_Type_Enum.Postgresql, .Server_Protocol = SQLLibConnectionSettings.Server_Protocol_Enum.TCPIP}
     End Function
 
     <Fact>
@@ -58,7 +58,7 @@ Public Class RepositoryTests
         Dim s As Interfaces.DLGlobalInterfaces.IRepositoryServer = c.serverLoad(Nothing, Nothing, "Sales")
         Assert.Equal("10.1.1.1", s.serverAddress)
         Assert.Equal("main shop", s.serverComments)
-        Assert.Equal(SQLLibConnectionSettings.Server_Type_Enum.PostGrest, s.serverType)
+        Assert.Equal(SQLLibConnectionSettings.Server_Type_Enum.Postgresql, s.serverType)
         Assert.Equal(SQLLibConnectionSettings.Server_Protocol_Enum.TCPIP, s.protocol)
         Assert.Equal(1433L, s.ServerPort)
         Assert.Equal("shop", c.serverLoadSQLLibConnectionSettings(s.serverGuid).Database)

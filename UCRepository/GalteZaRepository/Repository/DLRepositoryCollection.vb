@@ -700,7 +700,7 @@ Namespace GalteZaRepository.Repository
                         ElseIf .Item("ServerTypeValue") = "MySQL" Then
                             _returnServerDetails.Server_Type = SQLLibConnectionSettings.Server_Type_Enum.MySQL
                         ElseIf .Item("ServerTypeValue") = "PostgreSQL" Then
-                            _returnServerDetails.Server_Type = SQLLibConnectionSettings.Server_Type_Enum.PostGrest
+                            _returnServerDetails.Server_Type = SQLLibConnectionSettings.Server_Type_Enum.Postgresql
                         End If
                     End If
                     _returnServerDetails.Server_Address = .Item("serverAddress")
